@@ -1,0 +1,4 @@
+Partial Class frmOGCTpane
+    Inherits System.Windows.Forms.Form
+
+End Class
