@@ -1,0 +1,98 @@
+' Test helpers: a fresh application data folder with the shipped data, a fresh stand-in host, and
+' answers for the modal dialogs a job opens.
+Imports System.Collections.Generic
+Imports System.Reflection
+
+Friend Module Support
+    Friend ReadOnly Property Settings As IxvaDex.My.MySettings = IxvaDex.My.MySettings.Default
+    Public ReadOnly Property AppData As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
+    Public Property ProjectRoot As String
+
+    ''' <summary>Each test starts on the shipped data, no project open, and a new stand-in host.</summary>
+    Public Function NewHost() As Mindjet.MindManager.Interop.Application
+        Dim target As String = Path.Combine(AppData, "OPTi-P2V2")
+        If Directory.Exists(target) Then Directory.Delete(target, True)
+        My.Computer.FileSystem.CopyDirectory(Environment.GetEnvironmentVariable("IXVADEX_DATA"), target)
+        ProjectRoot = Path.Combine(AppData, "Projekte" & Guid.NewGuid().ToString("N").Substring(0, 6))
+        Directory.CreateDirectory(ProjectRoot)
+        MasterTasks.ClearUserSettings()
+        Connect.ProjectOpen = False
+        Connect.o_MM = New Mindjet.MindManager.Interop.Application
+        Dialogs.Clear()
+        Return Connect.o_MM
+    End Function
+
+    ''' <summary>The files and addresses handed to the shell since the last call.</summary>
+    Public Function ShellOpened() As List(Of String)
+        Dim log As String = Environment.GetEnvironmentVariable("SHELL_OPEN_LOG")
+        Dim lines As New List(Of String)
+        For i As Integer = 1 To 40
+            If File.Exists(log) Then Exit For
+            Threading.Thread.Sleep(50)
+        Next
+        If File.Exists(log) Then
+            lines.AddRange(File.ReadAllLines(log))
+            File.Delete(log)
+        End If
+        Return lines
+    End Function
+End Module
+
+''' <summary>Answers the dialogs a job opens, in the order they are expected.</summary>
+Public Module Dialogs
+    Private ReadOnly Expected As New Queue(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
+    Public ReadOnly Seen As New List(Of String)
+    Private WithEvents Ticker As Timer
+    Private ReadOnly Handled As New HashSet(Of Form)
+
+    Public Sub Clear()
+        Expected.Clear()
+        Seen.Clear()
+    End Sub
+
+    ''' <summary>The next form of type T is handed to answer.</summary>
+    Public Sub Expect(Of T As Form)(ByVal answer As Action(Of T))
+        Expect(Function(f) TypeOf f Is T, Sub(f) answer(CType(f, T)))
+    End Sub
+
+    ''' <summary>The next message box is closed with result; its text is kept in Seen.</summary>
+    Public Sub ExpectMessage(Optional ByVal result As DialogResult = DialogResult.OK)
+        Expect(Function(f) f.GetType().Name = "MessageBoxForm", Sub(f) f.DialogResult = result)
+    End Sub
+
+    Public Sub Expect(ByVal match As Func(Of Form, Boolean), ByVal answer As Action(Of Form))
+        Expected.Enqueue(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(match, answer))
+        If Ticker Is Nothing Then
+            Ticker = New Timer With {.Interval = 100}
+        End If
+        Ticker.Start()
+    End Sub
+
+    Public ReadOnly Property Pending As Integer
+        Get
+            Return Expected.Count
+        End Get
+    End Property
+
+    Public Function MessageText(ByVal f As Form) As String
+        Dim text As String = f.Text
+        For Each fi As FieldInfo In f.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic)
+            If fi.FieldType Is GetType(String) Then text &= " | " & CStr(fi.GetValue(f))
+        Next
+        Return text
+    End Function
+
+    Private Sub Ticker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Ticker.Tick
+        If Expected.Count = 0 Then Ticker.Stop() : Return
+        For Each f As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList()
+            If Handled.Contains(f) OrElse Not f.Visible OrElse Not f.Modal Then Continue For
+            If Expected.Peek().Key(f) Then
+                Handled.Add(f)
+                Seen.Add(MessageText(f))
+                Dim answer = Expected.Dequeue().Value
+                f.BeginInvoke(New MethodInvoker(Sub() answer(f)))
+                Return
+            End If
+        Next
+    End Sub
+End Module
