@@ -22,6 +22,44 @@ Friend Module Support
         Return Connect.o_MM
     End Function
 
+    ''' <summary>Creates a project through "Meine Projekte" > "Neu", as a user does.</summary>
+    Public Function CreateProject(ByVal name As String, Optional ByVal manager As String = "Erika Muster") As String
+        Dialogs.Expect(Of frmMyProjects)(Sub(f)
+                                             f.btnNew.PerformClick()
+                                             f.Close()
+                                         End Sub)
+        Dialogs.Expect(Of frmNewProject)(Sub(f)
+                                             f.txtProjectPrefixName.Text = name
+                                             f.txtProjectManager.Text = manager
+                                             f.txtProjectSaveLocation.Text = ProjectRoot
+                                             f.cboProjectType.SelectedIndex = 0
+                                             f.txtProjectDescription.Text = "Beschreibung von " & name
+                                             f.btnCreateProject.PerformClick()
+                                         End Sub)
+        Call New Connect().cmdProjects_Click()
+        Assert.Equal(0, Dialogs.Pending)
+        Return Path.Combine(ProjectRoot, name)
+    End Function
+
+    ''' <summary>Opens a registered project through "Meine Projekte" > "Öffnen".</summary>
+    Public Sub OpenProject(ByVal name As String)
+        Dialogs.Expect(Of frmMyProjects)(Sub(f)
+                                             f.TreeView1.SelectedNode = FindNode(f.TreeView1.Nodes, name)
+                                             f.btnOpen.PerformClick()
+                                         End Sub)
+        Call New Connect().cmdProjects_Click()
+        Assert.Equal(0, Dialogs.Pending)
+    End Sub
+
+    Public Function FindNode(ByVal nodes As TreeNodeCollection, ByVal text As String) As TreeNode
+        For Each n As TreeNode In nodes
+            If n.Text = text Then Return n
+            Dim found As TreeNode = FindNode(n.Nodes, text)
+            If found IsNot Nothing Then Return found
+        Next
+        Return Nothing
+    End Function
+
     ''' <summary>The files and addresses handed to the shell since the last call.</summary>
     Public Function ShellOpened() As List(Of String)
         Dim log As String = Environment.GetEnvironmentVariable("SHELL_OPEN_LOG")
@@ -43,7 +81,6 @@ Public Module Dialogs
     Private ReadOnly Expected As New Queue(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
     Public ReadOnly Seen As New List(Of String)
     Private WithEvents Ticker As Timer
-    Private ReadOnly Handled As New HashSet(Of Form)
 
     Public Sub Clear()
         Expected.Clear()
@@ -85,9 +122,8 @@ Public Module Dialogs
     Private Sub Ticker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Ticker.Tick
         If Expected.Count = 0 Then Ticker.Stop() : Return
         For Each f As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList()
-            If Handled.Contains(f) OrElse Not f.Visible OrElse Not f.Modal Then Continue For
+            If Not f.Visible OrElse Not f.Modal Then Continue For
             If Expected.Peek().Key(f) Then
-                Handled.Add(f)
                 Seen.Add(MessageText(f))
                 Dim answer = Expected.Dequeue().Value
                 f.BeginInvoke(New MethodInvoker(Sub() answer(f)))
