@@ -3,6 +3,7 @@
 set -e
 cd "$(dirname "$0")/.."
 dotnet build tests/Tests.vbproj -c Release -nologo -v q
+dotnet build example/Example.vbproj -c Release -nologo -v q
 export XDG_CONFIG_HOME=$(mktemp -d)
 export XDG_DATA_HOME="$XDG_CONFIG_HOME/share"
 export MONO_IOMAP=all
