@@ -292,7 +292,7 @@ Partial Module NewProject
                                             dAX2og = nodes.Attributes("OGCGuidance").Value.ToString
                                         End If
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            dAX1ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            dAX2ug = nodes.Attributes("UserGuidance").Value.ToString
                                         End If
 
                                     ' The path1 to path3 entries read only Path and BookMark.

@@ -56,6 +56,7 @@ Partial Module NewProject
             ' loop that needs the caller's topic must copy it into a separate variable before this
             ' line.
             For Each mTopic In LinkedMapDoc.Range(MmRange.mmRangeAllTopics)  'Get all subtopics from the linked map
+                tType = "null"
                 ' Only topics carrying this attribute namespace have their attributes read and
                 ' pass through the DocId and TopicId selects. All attributes below are read from
                 ' the same namespace.

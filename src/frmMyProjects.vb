@@ -265,6 +265,7 @@ Public Class frmMyProjects
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Dim strSearch As String = My.Settings.ProjectPrefixName.ToString
+        RefreshProperties()
 
         ' The pattern "*name*" matches any document whose name contains the prefix, e.g. "Alpha"
         ' matches "Alpha2 - Cockpit des Projekts.mmap". With an empty prefix the pattern is "**",
@@ -288,8 +289,7 @@ Public Class frmMyProjects
             HandleError("Error: " & ex.Message & ". Stack: " & ex.StackTrace)
         End Try
 
-        ' These steps also run when saving or closing a document failed.
-        RefreshProperties()
+        ' This step also runs when saving or closing a document failed.
         ClearUserSettings()
 
         Connect.ProjectOpen = False
