@@ -14,6 +14,19 @@ Public Class frmTask
         cmbDuration.Text = "Tag(e)"
     End Sub
 
+    ''' <summary>
+    ''' When editing, also shows the task's resources: editTask writes the box back over them.
+    ''' </summary>
+    Private Sub frmTask_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Try
+            If RadioButton1.Checked Then
+                txtResources.Text = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Task.Resources
+            End If
+        Catch ex As Exception
+            m_HandleError.HandleError("Error: " & ex.Message & ". Stack: " & ex.StackTrace)
+        End Try
+    End Sub
+
     Private Sub TextBox1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
         Try
             ' A task needs a name, because it becomes the topic text.
