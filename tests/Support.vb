@@ -2,6 +2,7 @@
 ' answers for the modal dialogs a job opens.
 Imports System.Collections.Generic
 Imports System.Reflection
+Imports System.Diagnostics
 
 Friend Module Support
     Friend ReadOnly Property Settings As IxvaDex.My.MySettings = IxvaDex.My.MySettings.Default
@@ -19,6 +20,8 @@ Friend Module Support
         Connect.ProjectOpen = False
         Connect.o_MM = New Mindjet.MindManager.Interop.Application
         Dialogs.Clear()
+        CatchShellStarts()
+        Opened.Clear()
         Return Connect.o_MM
     End Function
 
@@ -60,19 +63,31 @@ Friend Module Support
         Return Nothing
     End Function
 
-    ''' <summary>The files and addresses handed to the shell since the last call.</summary>
+    Private ReadOnly Opened As New List(Of String)
+    Private Patched As Boolean
+
+    ''' <summary>The files and addresses handed to the shell (Process.Start) since the last call;
+    ''' the calls are caught here instead of reaching the desktop's opener.</summary>
     Public Function ShellOpened() As List(Of String)
-        Dim log As String = Environment.GetEnvironmentVariable("SHELL_OPEN_LOG")
-        Dim lines As New List(Of String)
-        For i As Integer = 1 To 40
-            If File.Exists(log) Then Exit For
-            Threading.Thread.Sleep(50)
-        Next
-        If File.Exists(log) Then
-            lines.AddRange(File.ReadAllLines(log))
-            File.Delete(log)
-        End If
-        Return lines
+        Dim result As New List(Of String)(Opened)
+        Opened.Clear()
+        Return result
+    End Function
+
+    Private Sub CatchShellStarts()
+        If Patched Then Return
+        Patched = True
+        Dim harmony As New HarmonyLib.Harmony("IxvaDex.Tests")
+        Dim prefix As New HarmonyLib.HarmonyMethod(GetType(Support).GetMethod(NameOf(StartPrefix), BindingFlags.Static Or BindingFlags.NonPublic))
+        harmony.Patch(GetType(Process).GetMethod("Start", New Type() {GetType(String)}), prefix)
+        harmony.Patch(GetType(Process).GetMethod("Start", New Type() {GetType(ProcessStartInfo)}), prefix)
+    End Sub
+
+    Private Function StartPrefix(ByVal __args As Object(), ByRef __result As Process) As Boolean
+        Dim info = TryCast(__args(0), ProcessStartInfo)
+        Opened.Add(If(info Is Nothing, CStr(__args(0)), info.FileName))
+        __result = Nothing
+        Return False
     End Function
 End Module
 

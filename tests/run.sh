@@ -7,12 +7,6 @@ dotnet build example/Example.vbproj -c Release -nologo -v q
 export XDG_CONFIG_HOME=$(mktemp -d)
 export XDG_DATA_HOME="$XDG_CONFIG_HOME/share"
 export MONO_IOMAP=all
-# Files and addresses handed to the shell are logged here instead of being opened.
-mkdir -p "$XDG_CONFIG_HOME/bin"
-export SHELL_OPEN_LOG="$XDG_CONFIG_HOME/shell-open.log"
-printf '#!/bin/sh\necho "$1" >> "%s"\n' "$SHELL_OPEN_LOG" > "$XDG_CONFIG_HOME/bin/xdg-open"
-chmod +x "$XDG_CONFIG_HOME/bin/xdg-open"
-export PATH="$XDG_CONFIG_HOME/bin:$PATH"
 export IXVADEX_DATA="$PWD/data/OPTi-P2V2"
 RUNNER=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
 set +e
