@@ -12,11 +12,8 @@ Module MCheckForUpdates
 
         ' **************************************************************
         ' * First run check always returns 01/01/0001 00:00:00         *
-        ' * Check conversion problems
-        ' * http://msdn.microsoft.com/en-us/library/
-        ' * System.Convert.todatetime(v=VS.71).aspx                    *
         ' **************************************************************
-        If LastCheck.ToString().Contains("01/01/0001") Then
+        If LastCheck = Date.MinValue Then
             ' On first run the stamp is set to now, so the first online check happens only after
             ' the interval has passed.
             LastCheck = Date.UtcNow
