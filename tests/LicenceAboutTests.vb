@@ -82,24 +82,13 @@ Public Class LicenceAboutTests
         Assert.Equal("", Settings.LicenceKey)
     End Sub
 
-    ' Under Mono 6.8 a shell start of an address never reaches the desktop's opener (ShellOpened
-    ' stays empty): Process.Start throws, so these two tests see the hand-off in the handlers'
-    ' reports, and the activation dialog stays open after "Erwerb".
     <Fact>
     Public Sub PurchaseHandsShopAddressToShell()
         NewHost()
-        Dim report As String = Nothing
-        Dialogs.Expect(Of UserInfo)(Sub(f)
-                                        f.btnPurchase.PerformClick()
-                                        f.btnCancel.PerformClick()
-                                    End Sub)
-        Dialogs.Expect(Of frmError)(Sub(f)
-                                        report = f.txtBoxErrorMessage.Text
-                                        f.btnOK.PerformClick()
-                                    End Sub)
+        Dialogs.Expect(Of UserInfo)(Sub(f) f.btnPurchase.PerformClick())
         Assert.False(New ClsOptions().License(-1))
         Assert.Equal(0, Dialogs.Pending)
-        Assert.Matches("Process\.Start[^\n]*\n[^\n]*UserInfo\.btnPurchase_Click", report)
+        Assert.Equal({"http://www.vendor-shop.example"}, ShellOpened())
     End Sub
 
     ''' <summary>Opens About as the ribbon command does; returns its version and licence lines.</summary>
@@ -138,10 +127,8 @@ Public Class LicenceAboutTests
     <Fact>
     Public Sub HelpHandsGuideAddressToShell()
         NewHost()
-        Dialogs.ExpectMessage()
         Call New Connect().cmdHelp_Click()
-        Assert.Equal(0, Dialogs.Pending)
-        Assert.Matches("Process\.Start[^\n]*\n[^\n]*Connect\.cmdHelp_Click", Dialogs.Seen(0))
+        Assert.Equal({"http://support.brightfield-tools.example/help-guides/opti-p2/"}, ShellOpened())
     End Sub
 
     <Fact>
