@@ -7,11 +7,9 @@ Partial Public Class frmSchema
     ''' </summary>
     Private Sub btnSaveAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveAs.Click
         Try
+            ' Cancel returns an empty text, so nothing is stored.
             Dim newName As String = Trim(InputBox("Name des neuen Schemas:", "Speichern unter"))
-            If newName = "" Then
-                MsgBox("Bitte geben Sie einen Namen für das neue Schema ein.")
-                Exit Sub
-            End If
+            If newName = "" Then Exit Sub
 
             Dim xd As New XmlDocument
             xd.Load(Connect.strProjectTemplates & "xmlMySchemas.xml")
@@ -42,12 +40,12 @@ Partial Public Class frmSchema
 
     ''' <summary>
     ''' Removes the chosen schema from xmlMySchemas.xml after a confirmation. The first schema
-    ''' (the empty one) cannot be deleted.
+    ''' (the built-in Default schema) cannot be deleted.
     ''' </summary>
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         Try
             If Me.cboSelectSchema.SelectedIndex <= 0 Then
-                MsgBox("Das leere Schema kann nicht gelöscht werden.")
+                MsgBox("Das Vorgabeschema ""Default"" kann nicht gelöscht werden. Bitte wählen Sie ein eigenes Schema aus!")
                 Exit Sub
             End If
 
@@ -66,7 +64,7 @@ Partial Public Class frmSchema
             xd.Save(Connect.strProjectTemplates & "xmlMySchemas.xml")
 
             refreshSchemaList()
-            ' Show the first (empty) schema instead of the deleted one.
+            ' Show the first (built-in) schema instead of the deleted one.
             If cboSelectSchema.Items.Count > 0 Then cboSelectSchema.SelectedIndex = 0
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & vbCrLf & ". Stack: " & ex.StackTrace)

@@ -266,7 +266,7 @@ Partial Public Class frmSchema
         Me.lblGuideText.Name = "lblGuideText"
         Me.lblGuideText.Size = New System.Drawing.Size(510, 30)
         Me.lblGuideText.TabIndex = 3
-        Me.lblGuideText.Text = "Wählen Sie ein Schema und klicken Sie einen Eintrag an. Ein Doppelklick in den Baum gibt den Eintrag zum Bearbeiten frei (nicht beim leeren Schema)."
+        Me.lblGuideText.Text = "Wählen Sie ein Schema und klicken Sie einen Eintrag an. Ein Doppelklick in den Baum gibt den Eintrag zum Bearbeiten frei (nicht beim Vorgabeschema Default)."
         '
         'Button2
         '
