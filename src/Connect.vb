@@ -1429,7 +1429,7 @@ Imports Mindjet.MindManager.Interop
     End Sub
 
     ' This command is active just if a project is open
-    Public Sub cmdask_UpdateState(ByRef pEnabled As Boolean, ByRef pChecked As Boolean) Handles cmdStage.UpdateState
+    Public Sub cmdask_UpdateState(ByRef pEnabled As Boolean, ByRef pChecked As Boolean) Handles cmdTask.UpdateState
         Try
             If (ProjectOpen) AndAlso (o_MM(False).Count > 0) Then
                 If o_MM.ActiveDocument.CentralTopic.Text.Contains("Cockpit der Ausführung") Then

@@ -256,11 +256,11 @@ Public Class frmMyProjectReports
                     End Select
 
                     myLeadTopic = myLeadTopic.ParentTopic
-                    myLeadTopic = myLeadTopic.AddSubTopic("Abschluss: " & strCP & "/5")
+                    myLeadTopic = myLeadTopic.AddSubTopic("Abschluss: " & strCP & "/4")
                     myLeadTopic.Shape.SetTypes(MmStandardTopicShape.mmStandardTopicShapeNone, MmFloatingTopicShape.mmFloatingTopicShapeNone, MmCalloutTopicShape.mmCalloutTopicShapeNone)
-                    ' With "/5": 5 is green, 3, 4 and 6 or more are orange, 0 to 2 are red.
+                    ' With "/4": 4 is green, 3 and 5 or more are orange, 0 to 2 are red.
                     Select Case strCP
-                        Case 5 : myLeadTopic.Icons.AddStockIcon(MmStockIcon.mmStockIconFlagGreen, True)
+                        Case 4 : myLeadTopic.Icons.AddStockIcon(MmStockIcon.mmStockIconFlagGreen, True)
                         Case Is >= 3 : myLeadTopic.Icons.AddStockIcon(MmStockIcon.mmStockIconFlagOrange, True)
                         Case Is >= 0 : myLeadTopic.Icons.AddStockIcon(MmStockIcon.mmStockIconFlagRed, True)
                     End Select
