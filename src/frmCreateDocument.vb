@@ -329,7 +329,7 @@ Public Class frmCreateDocument
                 ListBox1.Items.Add(tInfo.Name)
             Next tInfo
             ListBox1.Sorted = True
-            TextBox1.Enabled = False
+            TextBox2.Enabled = False
         Catch ex As Exception
             m_HandleError.HandleError("Error: " & ex.Message & ". Stack: " & ex.StackTrace)
         End Try
@@ -343,7 +343,7 @@ Public Class frmCreateDocument
                 ListBox2.Items.Add(uInfo.Name)
             Next uInfo
             ListBox2.Sorted = True
-            TextBox2.Enabled = False
+            TextBox3.Enabled = False
         Catch ex As Exception
             m_HandleError.HandleError("Error: " & ex.Message & ". Stack: " & ex.StackTrace)
         End Try
@@ -351,7 +351,7 @@ Public Class frmCreateDocument
     Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
         Try
             ' The identifier box is usable only while a path text is present.
-            If TextBox1.Text = "" Or TextBox1.Text.Contains("Type location") Then
+            If TextBox1.Text = "" Or TextBox1.Text.Contains("Tippen Sie den Pfad") Then
                 TextBox2.Enabled = False
             Else
                 TextBox2.Enabled = True
@@ -363,7 +363,7 @@ Public Class frmCreateDocument
     Private Sub TextBox4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox4.TextChanged
         Try
             ' The identifier box is usable only while a path text is present.
-            If TextBox4.Text = "" Or TextBox4.Text.Contains("Type location") Then
+            If TextBox4.Text = "" Or TextBox4.Text.Contains("Tippen Sie den Pfad") Then
                 TextBox3.Enabled = False
             Else
                 TextBox3.Enabled = True
@@ -481,8 +481,7 @@ Public Class frmCreateDocument
                 TextBox1.Visible = True
                 TextBox1.BringToFront()
                 TextBox1.Enabled = True
-                ' This prompt is non-empty, so TextBox1_TextChanged enables TextBox2 before any
-                ' real path is entered.
+                ' TextBox1_TextChanged keeps TextBox2 disabled while this prompt is shown.
                 TextBox1.Text = "Tippen Sie den Pfad des Verzeichnisses ein oder zeigen Sie Ihn mit dem Browser"
             Else
                 Button4.Visible = False
@@ -518,7 +517,7 @@ Public Class frmCreateDocument
         Try
             ' SelectedText is the highlighted part of the edit field, not the chosen item, so this
             ' test looks only at that highlighted text.
-            If ComboBox1.SelectedText.Contains("Select Project") Then
+            If ComboBox1.SelectedText.Contains("Wählen Sie den/die Projekt") Then
                 TextBox2.Enabled = False
             Else
                 TextBox2.Enabled = True
@@ -569,7 +568,7 @@ Public Class frmCreateDocument
     End Sub
     Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox2.SelectedIndexChanged
         Try
-            If ComboBox2.SelectedText.Contains("Select Project") Then
+            If ComboBox2.SelectedText.Contains("Wählen Sie den/die Projekt") Then
                 TextBox3.Enabled = False
             Else
                 TextBox3.Enabled = True

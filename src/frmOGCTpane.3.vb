@@ -452,15 +452,15 @@ Partial Public Class frmOGCTpane
     End Sub
 
     ''' <summary>
-    ''' The result is 72% of the host width.
+    ''' The result is 75% of the host width.
     ''' </summary>
     Private Sub OfWindowToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OfWindowToolStripMenuItem3.Click
         Try
             Dim CurrentWidth As Double = Connect.o_MM.Width
             ' "/" yields a Double, so no integer truncation happens before the multiply. CInt then
-            ' rounds to the nearest whole number. For example, 1600 / 100 * 72 = 1152, and 1001 /
-            ' 100 * 72 = 720.72, which becomes 721.
-            Connect.OGCTpaneOPV2.Width = CInt((CurrentWidth / 100) * 72)
+            ' rounds to the nearest whole number. For example, 1600 / 100 * 75 = 1200, and 1001 /
+            ' 100 * 75 = 750.75, which becomes 751.
+            Connect.OGCTpaneOPV2.Width = CInt((CurrentWidth / 100) * 75)
         Catch ex As Exception
             m_HandleError.HandleError("Error: " & ex.Message & ". Stack: " & ex.StackTrace)
         End Try

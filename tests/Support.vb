@@ -60,6 +60,20 @@ Friend Module Support
         Return Nothing
     End Function
 
+    ''' <summary>
+    ''' Mono 6.8 never reaches its fallback to xdg-open for a file or folder it cannot execute
+    ''' (Process.Start fails instead): this hands what is shell-opened to the log as xdg-open would.
+    ''' </summary>
+    Sub New()
+        Dim shell As MethodInfo = GetType(Process).GetMethod("StartWithShellExecuteEx", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Call New HarmonyLib.Harmony("IxvaDex.Tests.Shell").Patch(shell, New HarmonyLib.HarmonyMethod(GetType(Support).GetMethod("ShellOpen", BindingFlags.NonPublic Or BindingFlags.Static)))
+    End Sub
+
+    Private Function ShellOpen(ByVal startInfo As ProcessStartInfo) As Boolean
+        File.AppendAllText(Environment.GetEnvironmentVariable("SHELL_OPEN_LOG"), startInfo.FileName & vbLf)
+        Return False
+    End Function
+
     ''' <summary>The files and addresses handed to the shell since the last call.</summary>
     Public Function ShellOpened() As List(Of String)
         Dim log As String = Environment.GetEnvironmentVariable("SHELL_OPEN_LOG")
