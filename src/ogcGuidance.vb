@@ -45,7 +45,7 @@ Public Class ogcGuidance
 
     Public Shared Sub cs_FolderURL_Fire()
         Try
-            Call Process.Start(Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("FolderURL"))
+            Call Process.Start(Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.brimevia.co.uk").GetAttributeValue("FolderURL"))
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & vbCrLf & ". Stack: " & ex.StackTrace)
         End Try

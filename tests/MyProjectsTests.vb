@@ -292,7 +292,7 @@ Public Class MyProjectsTests
             Dim subMap = Path.Combine(ProjectRoot, "Alpha", "Project Framework", "Alpha - Aktivitaet 15-4-2.mmap")
             For Each pair In {({"Projektlösungsansatz", "hilfe-dAX1.html"}), ({"Empfehlungen für Folgeaktionen", "hilfe-dAX2.html"})}
                 Dim t = TopicOf(subMap, pair(0))
-                Assert.Equal(pair(1), t("http://www.brimevia.co.uk").GetAttributeValue("UserURL"))
+                Assert.Equal(pair(1), t("http://www.olympic-limited.co.uk").GetAttributeValue("UserURL"))
                 Assert.Contains("cs_UserGuidance", t.ControlStripTypes)
             Next
         Finally

@@ -10,7 +10,7 @@ export MONO_IOMAP=all
 export IXVADEX_DATA="$PWD/data/OPTi-P2V2"
 RUNNER=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
 set +e
-mono "$RUNNER" tests/bin/Release/net48/IxvaDex.Tests.dll -parallel none -noshadow -xml "$XDG_CONFIG_HOME/results.xml" "$@" | tee "$XDG_CONFIG_HOME/out.txt"
+timeout 1200 mono "$RUNNER" tests/bin/Release/net48/IxvaDex.Tests.dll -parallel none -noshadow -xml "$XDG_CONFIG_HOME/results.xml" "$@" | tee "$XDG_CONFIG_HOME/out.txt"
 python3 - "$XDG_CONFIG_HOME/results.xml" <<'PY'
 import sys, xml.etree.ElementTree as ET
 try:
