@@ -134,11 +134,16 @@ Public Module Dialogs
         Return text
     End Function
 
+    Private Candidate As Form
+
     Private Sub Ticker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Ticker.Tick
         If Expected.Count = 0 Then Ticker.Stop() : Return
         For Each f As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Visible OrElse Not f.Modal Then Continue For
             If Expected.Peek().Key(f) Then
+                ' A dialog is answered on the tick after it is first seen, once it is laid out.
+                If f IsNot Candidate Then Candidate = f : Return
+                Candidate = Nothing
                 Seen.Add(MessageText(f))
                 Dim answer = Expected.Dequeue().Value
                 f.BeginInvoke(New MethodInvoker(Sub() answer(f)))

@@ -9,6 +9,9 @@ export XDG_DATA_HOME="$XDG_CONFIG_HOME/share"
 export MONO_IOMAP=all
 export IXVADEX_DATA="$PWD/data/OPTi-P2V2"
 RUNNER=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
+# A fresh home with a desktop folder, where the file dialogs start.
+export HOME="$XDG_CONFIG_HOME/home"
+mkdir -p "$HOME/Desktop"
 set +e
 timeout 1200 mono "$RUNNER" tests/bin/Release/net48/IxvaDex.Tests.dll -parallel none -noshadow -xml "$XDG_CONFIG_HOME/results.xml" "$@" | tee "$XDG_CONFIG_HOME/out.txt"
 python3 - "$XDG_CONFIG_HOME/results.xml" <<'PY'
