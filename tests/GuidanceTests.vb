@@ -65,7 +65,7 @@ Public Class GuidanceTests
                 CType(schema.SelectSingleNode("*[@Id='" & entry.Key & "']"), XmlElement).SetAttribute("UserGuidance", entry.Value)
             Next
             xml.Save(schemas)
-            folder = CreateWithSchema("Beratung")
+            folder = CreateProject("P9", schema:="Beratung")
         End If
         OpenProject("P9")
         Connect.OGCTpaneOPV2 = host.TaskPanes.Add(Connect.OTPOPV2.Handle.ToInt32, "", "OGC Beratung", "OGC MSP")
@@ -73,24 +73,6 @@ Public Class GuidanceTests
         Connect.OGCTpaneOPV2.Visible = False
         Engine.Listen(Connect.OTPOPV2.WebBrowser1)
         Return folder
-    End Function
-
-    Private Shared Function CreateWithSchema(ByVal schema As String) As String
-        Dialogs.Expect(Of frmMyProjects)(Sub(f)
-                                             f.btnNew.PerformClick()
-                                             f.Close()
-                                         End Sub)
-        Dialogs.Expect(Of frmNewProject)(Sub(f)
-                                             f.txtProjectPrefixName.Text = "P9"
-                                             f.txtProjectManager.Text = "Erika Muster"
-                                             f.txtProjectSaveLocation.Text = ProjectRoot
-                                             f.cboProjectType.SelectedIndex = 0
-                                             f.cboProjectSchema.Text = schema
-                                             f.txtProjectDescription.Text = "Beschreibung"
-                                             f.btnCreateProject.PerformClick()
-                                         End Sub)
-        Call New Connect().cmdProjects_Click()
-        Return Path.Combine(ProjectRoot, "P9")
     End Function
 
     Private Shared Function Map(ByVal folder As String, ByVal name As String) As Document

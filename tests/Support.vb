@@ -26,7 +26,7 @@ Friend Module Support
     End Function
 
     ''' <summary>Creates a project through "Meine Projekte" > "Neu", as a user does.</summary>
-    Public Function CreateProject(ByVal name As String, Optional ByVal manager As String = "Erika Muster") As String
+    Public Function CreateProject(ByVal name As String, Optional ByVal manager As String = "Erika Muster", Optional ByVal schema As String = Nothing) As String
         Dialogs.Expect(Of frmMyProjects)(Sub(f)
                                              f.btnNew.PerformClick()
                                              f.Close()
@@ -36,6 +36,7 @@ Friend Module Support
                                              f.txtProjectManager.Text = manager
                                              f.txtProjectSaveLocation.Text = ProjectRoot
                                              f.cboProjectType.SelectedIndex = 0
+                                             If schema IsNot Nothing Then f.cboProjectSchema.Text = schema
                                              f.txtProjectDescription.Text = "Beschreibung von " & name
                                              f.btnCreateProject.PerformClick()
                                          End Sub)
