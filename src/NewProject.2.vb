@@ -14,6 +14,10 @@ Partial Module NewProject
     ''' renamed, and the framework is built.
     ''' </summary>
     Public Sub CreateNewProject()
+        ' Every project starts from the values declared in NewProject.vb, not from those an
+        ' earlier project's schema left: the module's field initialisers run again.
+        GetType(NewProject).TypeInitializer.Invoke(Nothing, Nothing)
+        pathExecutionDesktopBM = Nothing : PathDocumentDesktopBM = Nothing : pathOrgChartBM = Nothing
 
         ' The folder is the save location joined to the prefix with one backslash. For example,
         ' "C:\Projects" and "Alpha" give "C:\Projects\Alpha". Every later path is built from this
@@ -22,8 +26,7 @@ Partial Module NewProject
 
         Try
             ' The match is on the exact text "Default". With "Default", the XML is never read and
-            ' every dA*, path*, Process* and activity* value keeps whatever it held before this
-            ' call.
+            ' every dA*, path*, Process* and activity* value keeps its declared value.
             If Not Connect.ProjectSchema = "Default" Then
                 ' A rejected schema ends the run here, before WriteXml is called or any folder is
                 ' created, so a bad schema leaves nothing on disk.

@@ -10,9 +10,9 @@ Partial Module NewProject
 
     Public pLang As String = "DE"
     ''' <summary>
-    ''' These paths are built only once, when the module is first used, from pLang and
-    ''' Connect.strProjectTemplates as they are at that moment. Changing either value later does not
-    ''' rebuild them. pLang must stay declared above this block, because field initializers run in
+    ''' These paths are built when the module is first used and again at the start of each
+    ''' CreateNewProject, from pLang and Connect.strProjectTemplates as they are at that moment.
+    ''' pLang must stay declared above this block, because field initializers run in
     ''' order. If it were declared below, pLang would still be Nothing here and the language folder
     ''' would drop out of every path. strProjectTemplates needs a trailing backslash, since pLang
     ''' follows it directly: "C:\T\" gives "C:\T\DE\Map Templates\Dashboards\Health Check.mmap".

@@ -265,8 +265,8 @@ Partial Public Class frmSchema
                                 TreeView1.Nodes(0).Nodes(1).Nodes.Add(newNode)
 
                             ' The path entries read only Name, Path and BookMark, so they need no
-                            ' guidance attributes. They never get a tree node, so they exist only
-                            ' in these fields.
+                            ' guidance attributes. Their tree nodes are the designer's fixed
+                            ' nodes tagged path1 to path3, so no node is added here.
                             Case "path1"
                                 path1_Name = SubNode.Attributes("Name").Value.ToString
                                 path1_Path = SubNode.Attributes("Path").Value.ToString

@@ -17,12 +17,17 @@ Partial Public Class frmSchema
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        ' Fixed tree: root with the branches activities (0), documents (1) and processes (2).
-        ' Every fixed node is tagged "X", which the click handler skips.
+        ' Fixed tree: root with the branches activities (0), documents (1), processes (2) and
+        ' cockpit maps (3). Every fixed branch is tagged "X", which the click handler skips; the
+        ' three cockpit maps are fixed nodes tagged path1 to path3.
         Dim TreeNode1 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("Aktivitäten", 3, 3)
         Dim TreeNode2 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("Dokumente", 2, 2)
         Dim TreeNode3 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("Prozesse", 0, 0)
-        Dim TreeNode4 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("Aktuelles Schema", 1, 1, New System.Windows.Forms.TreeNode() {TreeNode1, TreeNode2, TreeNode3})
+        Dim TreeNode5 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("Cockpit der Ausführung", 2, 1)
+        Dim TreeNode6 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("Cockpit des Dokumente", 2, 1)
+        Dim TreeNode7 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("Cockpit des Projektorganisation", 2, 1)
+        Dim TreeNode8 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("Cockpits", 2, 2, New System.Windows.Forms.TreeNode() {TreeNode5, TreeNode6, TreeNode7})
+        Dim TreeNode4 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("Aktuelles Schema", 1, 1, New System.Windows.Forms.TreeNode() {TreeNode1, TreeNode2, TreeNode3, TreeNode8})
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
         Me.lblSelectSchema = New System.Windows.Forms.Label()
         Me.cboSelectSchema = New System.Windows.Forms.ComboBox()
@@ -134,6 +139,14 @@ Partial Public Class frmSchema
         TreeNode3.SelectedImageIndex = 0
         TreeNode3.Tag = "X"
         TreeNode3.Text = "Prozesse"
+        TreeNode5.Name = "NodePath1"
+        TreeNode5.Tag = "path1"
+        TreeNode6.Name = "NodePath2"
+        TreeNode6.Tag = "path2"
+        TreeNode7.Name = "NodePath3"
+        TreeNode7.Tag = "path3"
+        TreeNode8.Name = "NodeCockpits"
+        TreeNode8.Tag = "X"
         TreeNode4.ImageIndex = 1
         TreeNode4.Name = "NodeRoot"
         TreeNode4.SelectedImageIndex = 1

@@ -179,20 +179,12 @@ Public Class GuidanceTests
 
     <Fact>
     Public Sub UserGuidanceStripShowsTheSchemasPageOnCockpitAndSubMap()
-        Try
-            Dim folder As String = Start(New Dictionary(Of String, String) From {{"Process4", "C:\Handbuch\Phase.html"}, {"dA1", "C:\Handbuch\Nutzen.html"}})
-            Pick(Connect.o_MM.ActiveDocument, "Steuern einer Phase")
-            Call New Connect().c_UserGuidance_Click()
-            Assert.Contains("cs_UserGuidance", Pick(Map(folder, "Aktivitaet 15-4-1"), "Nutzenrevisionsplan").ControlStripTypes)
-            Call New Connect().c_UserGuidance_Click()
-            Assert.Equal({"Go C:\Handbuch\Phase.html", "Go C:\Handbuch\Nutzen.html"}, Engine.Asked)
-        Finally
-            ' The schema's values stay in NewProject's fields for the next project of the session.
-            Dim m As Type = GetType(Connect).Assembly.GetType("IxvaDex.NewProject")
-            For Each name As String In {"Process4ug", "dA1ug"}
-                m.GetField(name, BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, "*")
-            Next
-        End Try
+        Dim folder As String = Start(New Dictionary(Of String, String) From {{"Process4", "C:\Handbuch\Phase.html"}, {"dA1", "C:\Handbuch\Nutzen.html"}})
+        Pick(Connect.o_MM.ActiveDocument, "Steuern einer Phase")
+        Call New Connect().c_UserGuidance_Click()
+        Assert.Contains("cs_UserGuidance", Pick(Map(folder, "Aktivitaet 15-4-1"), "Nutzenrevisionsplan").ControlStripTypes)
+        Call New Connect().c_UserGuidance_Click()
+        Assert.Equal({"Go C:\Handbuch\Phase.html", "Go C:\Handbuch\Nutzen.html"}, Engine.Asked)
     End Sub
 
     <Fact>

@@ -287,20 +287,35 @@ Public Class MyProjectsTests
             d.SetAttribute("OGCGuidance", "*") : d.SetAttribute("UserGuidance", "hilfe-" & id & ".html")
         Next
         schemas.Save(Path.Combine(AppData, "OPTi-P2V2", "xmlMySchemas.xml"))
-        Try
-            CreateAs("Alpha", 0, "Eigen")
-            Dim subMap = Path.Combine(ProjectRoot, "Alpha", "Project Framework", "Alpha - Aktivitaet 15-4-2.mmap")
-            For Each pair In {({"Projektlösungsansatz", "hilfe-dAX1.html"}), ({"Empfehlungen für Folgeaktionen", "hilfe-dAX2.html"})}
-                Dim t = TopicOf(subMap, pair(0))
-                Assert.Equal(pair(1), t("http://www.olympic-limited.co.uk").GetAttributeValue("UserURL"))
-                Assert.Contains("cs_UserGuidance", t.ControlStripTypes)
-            Next
-        Finally
-            ' The schema's values stay in the module for later projects of this process; give the next test the default.
-            For Each field In {"dAX1ug", "dAX2ug"}
-                GetType(Connect).Assembly.GetType("IxvaDex.NewProject").GetField(field, BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, "*")
-            Next
-        End Try
+        CreateAs("Alpha", 0, "Eigen")
+        Dim subMap = Path.Combine(ProjectRoot, "Alpha", "Project Framework", "Alpha - Aktivitaet 15-4-2.mmap")
+        For Each pair In {({"Projektlösungsansatz", "hilfe-dAX1.html"}), ({"Empfehlungen für Folgeaktionen", "hilfe-dAX2.html"})}
+            Dim t = TopicOf(subMap, pair(0))
+            Assert.Equal(pair(1), t("http://www.olympic-limited.co.uk").GetAttributeValue("UserURL"))
+            Assert.Contains("cs_UserGuidance", t.ControlStripTypes)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub DefaultProjectAfterAUserSchemaProjectStartsFromTheShippedValues()
+        NewHost()
+        Dim own = Path.Combine(ProjectRoot, "Eigener Nutzenplan.doc")
+        File.WriteAllText(own, "Eigene Vorlage")
+        Dim schemas As New XmlDocument
+        schemas.Load(Path.Combine(AppData, "OPTi-P2V2", "xmlMySchemas.xml"))
+        Dim schema = CType(schemas.DocumentElement.AppendChild(schemas.DocumentElement.FirstChild.CloneNode(True)), XmlElement)
+        schema.SetAttribute("Name", "Eigen")
+        Dim dA1 = CType(schema.SelectSingleNode("*[@Id='dA1']"), XmlElement)
+        dA1.SetAttribute("Path", own) : dA1.SetAttribute("UserGuidance", "hilfe-dA1.html")
+        schemas.Save(Path.Combine(AppData, "OPTi-P2V2", "xmlMySchemas.xml"))
+        CreateAs("Alpha", 0, "Eigen")
+        CreateAs("Delta", 0, "Default")
+        For Each pair In {({"Alpha", "Eigener Nutzenplan.doc", "hilfe-dA1.html"}), ({"Delta", "Nutzenrevisionsplan.doc", "*"})}
+            Dim folder = Path.Combine(ProjectRoot, pair(0))
+            Assert.Equal({pair(0) & " - " & pair(1)}, Directory.GetFiles(Path.Combine(folder, "Projektdokumente", "Baselines"), "*Nutzen*").Select(AddressOf Path.GetFileName))
+            Dim t = TopicOf(Path.Combine(folder, "Project Framework", pair(0) & " - Aktivitaet 15-4-1.mmap"), "Nutzenrevisionsplan")
+            Assert.Equal(pair(2), t("http://www.olympic-limited.co.uk").GetAttributeValue("UserURL"))
+        Next
     End Sub
 
     <Fact>

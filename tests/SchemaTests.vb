@@ -75,7 +75,7 @@ Public Class SchemaTests
                          End Sub)
         Assert.Equal({"Default"}, items)
         Assert.Equal("Aktuelles Schema - Default", caption)
-        Assert.Equal({40, 19, 7}, counts)
+        Assert.Equal({40, 19, 7, 3}, counts)
         Assert.Equal({"Business Case", "*", "*", "*"}, boxes)
         Assert.True(locked)
     End Sub
@@ -84,7 +84,11 @@ Public Class SchemaTests
     Public Sub SaveAsThenEditAndApplyReachesTheFileAndANewProject()
         NewHost()
         Const Guide As String = "C:\Leitfaden\Nutzen.html"
-        Dim items As String() = Nothing, shown As String = Nothing, unlocked As Boolean
+        ' An own execution cockpit, told apart from the shipped one by an extra topic.
+        Dim cockpit As String = Path.Combine(ProjectRoot, "Eigene Karten", "Cockpit der Ausführung.mmap")
+        Directory.CreateDirectory(Path.GetDirectoryName(cockpit))
+        File.WriteAllText(cockpit, "<Map><Topic Text=""Cockpit der Ausführung""><Topic Text=""Eigener Zweig"" /></Topic></Map>")
+        Dim items As String() = Nothing, shown As String = Nothing, unlocked As Boolean, cockpitShown As String() = Nothing
         WithSchemaDialog(Sub(f)
                              f.cboSelectSchema.SelectedIndex = 0
                              f.btnSaveAs.PerformClick()
@@ -96,7 +100,20 @@ Public Class SchemaTests
                              f.TextBox1.Text = "Nutzenplan"
                              f.TextBox4.Text = Guide
                              f.Apply.PerformClick()
-                         End Sub, Sub() ExpectInputBox("Mein Schema"))
+                             ClickNode(f, "Cockpit der Ausführung")
+                             cockpitShown = {f.TextBox1.Text, f.TextBox2.Text}
+                             DoubleClickTree(f)
+                             f.Button3.PerformClick()
+                             f.Apply.PerformClick()
+                         End Sub, Sub()
+                                      ExpectInputBox("Mein Schema")
+                                      ' Under Mono the OpenFileDialog is a DialogForm whose editable combo box takes the file name.
+                                      Dialogs.Expect(Function(d) d.GetType().Name = "DialogForm",
+                                                     Sub(d)
+                                                         d.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = cockpit
+                                                         CType(d.AcceptButton, Button).PerformClick()
+                                                     End Sub)
+                                  End Sub)
         Assert.Equal({"Default", "Mein Schema"}, items)
         Assert.Equal("Aktuelles Schema - Mein Schema", shown)
         Assert.True(unlocked)
@@ -104,8 +121,10 @@ Public Class SchemaTests
         Assert.Equal({"Nutzenplan", Guide}, {edited.GetAttribute("Name"), edited.GetAttribute("UserGuidance")})
         Assert.Equal("*", Entry("Default", "dA1").GetAttribute("UserGuidance"))
         Assert.Equal(Entry("Default", "activity40").OuterXml, Entry("Mein Schema", "activity40").OuterXml)
+        Assert.Equal({"Cockpit der Ausführung", "*"}, cockpitShown)
+        Assert.Equal(cockpit, Entry("Mein Schema", "path1").GetAttribute("Path"))
 
-        ' The new-project dialog offers the schema, and a project made with it carries the guidance.
+        ' The new-project dialog offers the schema, and a project made with it carries the guidance and the own cockpit.
         Dim offered As String() = Nothing
         Dialogs.Expect(Of frmMyProjects)(Sub(f)
                                              f.btnNew.PerformClick()
@@ -120,17 +139,13 @@ Public Class SchemaTests
                                              f.cboProjectType.SelectedIndex = 0
                                              f.btnCreateProject.PerformClick()
                                          End Sub)
-        Try
-            Call New Connect().cmdProjects_Click()
-            Assert.Equal(0, Dialogs.Pending)
-            Assert.Equal({"Default", "Mein Schema"}, offered)
-            Assert.Equal("Mein Schema", Connect.ProjectSchema)
-            Dim maps = Directory.GetFiles(Path.Combine(ProjectRoot, "Schemaprojekt"), "*.mmap", SearchOption.AllDirectories)
-            Assert.Contains(maps, Function(m) File.ReadAllText(m).Contains(Guide))
-        Finally
-            ' NewProject keeps a schema's values for the rest of the session; later tests start without them.
-            GetType(Connect).Assembly.GetType("IxvaDex.NewProject").GetField("dA1ug", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, "*")
-        End Try
+        Call New Connect().cmdProjects_Click()
+        Assert.Equal(0, Dialogs.Pending)
+        Assert.Equal({"Default", "Mein Schema"}, offered)
+        Assert.Equal("Mein Schema", Connect.ProjectSchema)
+        Dim maps = Directory.GetFiles(Path.Combine(ProjectRoot, "Schemaprojekt"), "*.mmap", SearchOption.AllDirectories)
+        Assert.Contains(maps, Function(m) File.ReadAllText(m).Contains(Guide))
+        Assert.Contains("Eigener Zweig", File.ReadAllText(Path.Combine(ProjectRoot, "Schemaprojekt", "Schemaprojekt - Cockpit der Ausführung.mmap")))
     End Sub
 
     <Fact>
