@@ -1394,6 +1394,8 @@ Imports Mindjet.MindManager.Interop
                 Else
                     pEnabled = False
                 End If
+            Else
+                pEnabled = False
             End If
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & vbCrLf & ". Stack: " & ex.StackTrace)
@@ -1422,6 +1424,8 @@ Imports Mindjet.MindManager.Interop
                 Else
                     pEnabled = False
                 End If
+            Else
+                pEnabled = False
             End If
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & vbCrLf & ". Stack: " & ex.StackTrace)
@@ -1437,6 +1441,8 @@ Imports Mindjet.MindManager.Interop
                 Else
                     pEnabled = False
                 End If
+            Else
+                pEnabled = False
             End If
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & vbCrLf & ". Stack: " & ex.StackTrace)

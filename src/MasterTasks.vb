@@ -605,10 +605,11 @@ Module MasterTasks
                 memberEmail = ""
             End If
 
-            ' With no label present, "T.B.A." is added, but memberName keeps whatever value it
-            ' already held. With several labels, the last one wins.
+            ' With no label present, "T.B.A." is added and shown as the name. With several
+            ' labels, the last one wins.
             If oTopic.TextLabels.Count = 0 Then
                 oTopic.TextLabels.AddTextLabel("T.B.A.", True)
+                memberName = "T.B.A."
             Else
                 For Each labl As TextLabel In oTopic.TextLabels
                     memberName = labl.Name.ToString
@@ -740,8 +741,8 @@ Module MasterTasks
                 oTopic = oDoc.Selection.PrimaryTopic
                 frmStages.TextBox3.Text = oTopic.Text.ToString
                 frmStages.TextBox1.Text = oTopic.Notes.Text.ToString
-                ' Captures the stage title before the dialog can change it, so that editStage can
-                ' still find the existing folder.
+                ' Captures the stage title before the dialog can change it, so that editStage and
+                ' deleteStage can still find the existing folder.
                 DirName = frmStages.TextBox3.Text.ToString
             ElseIf oDoc.Selection.PrimaryTopic.IsCentralTopic Then
                 frmStages.RadioButton2.Checked = True
@@ -750,8 +751,9 @@ Module MasterTasks
             End If
 
             If frmStages.ShowDialog = Windows.Forms.DialogResult.OK Then
-                ' createStage and deleteStage read stageName and stageComments as they already
-                ' stand. This method assigns them only on the edit path.
+                ' createStage reads stageName and stageComments as they already stand, and
+                ' deleteStage the selected stage's DirName. This method assigns them only on the
+                ' edit path.
                 If frmStages.RadioButton2.Checked = True Then
                     Call createStage()
                 End If
@@ -841,7 +843,7 @@ Module MasterTasks
     End Sub
 
     Public Sub deleteStage()
-        Dim sDir As String = My.Settings.ProjectSaveLocation & "\" & My.Settings.ProjectPrefixName & "\Projektdokumente\Phasenplaene\" & stageName
+        Dim sDir As String = My.Settings.ProjectSaveLocation & "\" & My.Settings.ProjectPrefixName & "\Projektdokumente\Phasenplaene\" & DirName
 
         Try
             If System.IO.Directory.Exists(sDir) Then

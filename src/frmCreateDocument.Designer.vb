@@ -308,7 +308,7 @@ Partial Class frmCreateDocument
         Me.TabPage2.Padding = New System.Windows.Forms.Padding(3)
         Me.TabPage2.Size = New System.Drawing.Size(381, 301)
         Me.TabPage2.TabIndex = 1
-        Me.TabPage2.Text = "Kernvorlagen"
+        Me.TabPage2.Text = "Benutzervorlagen"
         '
         'Button13
         '
@@ -507,7 +507,7 @@ Partial Class frmCreateDocument
         Me.TabPage3.Padding = New System.Windows.Forms.Padding(3)
         Me.TabPage3.Size = New System.Drawing.Size(381, 301)
         Me.TabPage3.TabIndex = 2
-        Me.TabPage3.Text = "Benutzervorlagen"
+        Me.TabPage3.Text = "Kernvorlagen"
         '
         'Button14
         '

@@ -14,7 +14,7 @@ Public Class frmStage
     End Sub
 
     ''' <summary>
-    ''' Hands the name and comments to MasterTasks, where createStage and deleteStage read them.
+    ''' Hands the name and comments to MasterTasks, where createStage and editStage read them.
     ''' </summary>
     Private Sub btnCommit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCommit.Click
         Try

@@ -247,8 +247,10 @@ Public Class GuidanceTests
     Public Sub NewDocStripCreatesFromAUserTemplateIntoAChosenFolder()
         Dim folder As String = Start()
         Pick(Map(folder, "Aktivitaet 15-4-1"), "Neues Dokument anlegen")
+        Dim captions As String() = Nothing
         Dialogs.Expect(Of frmCreateDocument)(Sub(f)
                                                  f.TabControl1.SelectedTab = f.TabPage2
+                                                 captions = {f.TabPage2.Text, f.TabPage3.Text}
                                                  f.ListBox2.SelectedItem = "Eigene Vorlage.doc"
                                                  f.TextBox4.Text = folder & "\Projektdokumente\Berichte"
                                                  f.TextBox3.Text = "Mai"
@@ -258,6 +260,7 @@ Public Class GuidanceTests
         Call New Connect().c_NEwDoc_Click()
         Assert.Equal(0, Dialogs.Pending)
         Assert.True(File.Exists(folder & "\Projektdokumente\Berichte\P9 - Eigene Vorlage - Mai.doc"))
+        Assert.Equal({"Benutzervorlagen", "Kernvorlagen"}, captions)
     End Sub
 
     <Fact>

@@ -66,14 +66,17 @@ Public Class MapEditTests
         Assert.True(Directory.Exists(StageDir("Planung")))
         Assert.False(Directory.Exists(StageDir("Initiierung")))
 
+        ' The selected stage's folder goes with it, whatever name the box holds.
         doc.Selection.Set(Child(doc.CentralTopic, "Umsetzung"))
         Dialogs.Expect(Of frmStage)(Sub(f)
                                         f.RadioButton3.Checked = True
+                                        f.TextBox3.Text = "Planung"
                                         f.btnCommit.PerformClick()
                                     End Sub)
         Run(AddressOf New Connect().cmdStage_Click)
         Assert.Equal({"Planung"}, doc.CentralTopic.SubTopics.Select(Function(t) t.Text))
         Assert.False(Directory.Exists(StageDir("Umsetzung")))
+        Assert.True(Directory.Exists(StageDir("Planung")))
 
         ' A stage whose folder exists is refused.
         doc.Selection.Set(Nothing)
@@ -203,6 +206,15 @@ Public Class MapEditTests
             Run(AddressOf New Connect().cmdProjMem_Click)
             Assert.Equal(answer = DialogResult.No, Child(doc.CentralTopic, "Projektleitung") IsNot Nothing)
         Next
+
+        ' A role without a name shows "T.B.A.", not the name of the role looked at before.
+        doc.Selection.Set(Child(doc.CentralTopic, "Lenkungsausschuss"))
+        Dialogs.Expect(Of frmProjectMember)(Sub(f)
+                                                Shown = f.TextBox2.Text
+                                                f.btnCancel.PerformClick()
+                                            End Sub)
+        Run(AddressOf New Connect().cmdProjMem_Click)
+        Assert.Equal("T.B.A.", Shown)
     End Sub
 
     <Fact>

@@ -203,13 +203,14 @@ Public Class ProjectCommandsTests
         Assert.Equal({"Projekt: n/a", "Projektmanager: n/a ", "Projektstatus: n/a"}, captions())
         Assert.True(addIn.cmdMySchemas.QueryEnabled())
         Assert.True(addIn.cmdProjRep.QueryEnabled())
+        Dim onMap = Function() {addIn.cmdProjMem.QueryEnabled(), addIn.cmdStage.QueryEnabled(), addIn.cmdTask.QueryEnabled()}
+        Assert.Equal({False, False, False}, onMap())
 
         CreateProject("Alpha")
         OpenProject("Alpha")
         Assert.All(projectCommands, Sub(c) Assert.True(c.QueryEnabled()))
         Assert.Equal({"Projekt: Alpha", "Projektmanager: Erika Muster", "Projektstatus: Erwarte Initiierung"}, captions())
         Assert.False(addIn.cmdMySchemas.QueryEnabled())
-        Dim onMap = Function() {addIn.cmdProjMem.QueryEnabled(), addIn.cmdStage.QueryEnabled(), addIn.cmdTask.QueryEnabled()}
         Assert.Equal({False, False, False}, onMap())
         addIn.cmdOrgChart_Click()
         Assert.Equal({True, False, False}, onMap())
