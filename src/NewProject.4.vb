@@ -21,9 +21,9 @@ Partial Module NewProject
             Dim TempPerm As Security.Permissions.FileIOPermission
             ' The asserted path has to be exactly the file opened and saved on the next lines. If
             ' the file name changes, change it in both places.
-            TempPerm = New Security.Permissions.FileIOPermission(Security.Permissions.FileIOPermissionAccess.Write, sPath & "\" & Connect.ProjectPrefixName & " - Cockpit der Ausführung.mmap")
+            TempPerm = New Security.Permissions.FileIOPermission(Security.Permissions.FileIOPermissionAccess.Write, sPath & "\" & Connect.ProjectPrefixName & " - " & GetFileName(pathExecutionDesktop))
             TempPerm.Assert()
-            Dim o_Main_Doc As Mindjet.MindManager.Interop.Document = Connect.o_MM.Documents.Open(sPath & "\" & Connect.ProjectPrefixName & " - Cockpit der Ausführung.mmap", "", False)
+            Dim o_Main_Doc As Mindjet.MindManager.Interop.Document = Connect.o_MM.Documents.Open(sPath & "\" & Connect.ProjectPrefixName & " - " & GetFileName(pathExecutionDesktop), "", False)
             ' vbCrLf puts the project prefix on a second line under the map title.
             o_Main_Doc.CentralTopic.Text = "Cockpit der Ausführung" & vbCrLf & Connect.ProjectPrefixName
             o_Main_Doc.CentralTopic.TextLabels.AddTextLabel("Projektmanager: " & Connect.ProjectManager, True)

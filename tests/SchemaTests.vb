@@ -85,7 +85,7 @@ Public Class SchemaTests
         NewHost()
         Const Guide As String = "C:\Leitfaden\Nutzen.html"
         ' An own execution cockpit, told apart from the shipped one by an extra topic.
-        Dim cockpit As String = Path.Combine(ProjectRoot, "Eigene Karten", "Cockpit der Ausführung.mmap")
+        Dim cockpit As String = Path.Combine(ProjectRoot, "Eigene Karten", "Eigenes Cockpit der Ausführung.mmap")
         Directory.CreateDirectory(Path.GetDirectoryName(cockpit))
         File.WriteAllText(cockpit, "<Map><Topic Text=""Cockpit der Ausführung""><Topic Text=""Eigener Zweig"" /></Topic></Map>")
         Dim items As String() = Nothing, shown As String = Nothing, unlocked As Boolean, cockpitShown As String() = Nothing
@@ -145,7 +145,13 @@ Public Class SchemaTests
         Assert.Equal("Mein Schema", Connect.ProjectSchema)
         Dim maps = Directory.GetFiles(Path.Combine(ProjectRoot, "Schemaprojekt"), "*.mmap", SearchOption.AllDirectories)
         Assert.Contains(maps, Function(m) File.ReadAllText(m).Contains(Guide))
-        Assert.Contains("Eigener Zweig", File.ReadAllText(Path.Combine(ProjectRoot, "Schemaprojekt", "Schemaprojekt - Cockpit der Ausführung.mmap")))
+        ' The own cockpit keeps its file name behind the prefix, and the build runs through it.
+        Dim app As New Mindjet.MindManager.Interop.Application()
+        Dim own As Topic = app.Documents.Open(Path.Combine(ProjectRoot, "Schemaprojekt", "Schemaprojekt - Eigenes Cockpit der Ausführung.mmap"), "", False).CentralTopic
+        Assert.Equal({"Cockpit der Ausführung" & vbCrLf & "Schemaprojekt", "Eigener Zweig"}, {own.Text, own.SubTopics(0).Text})
+        Dim project As Document = app.Documents.Open(Path.Combine(ProjectRoot, "Schemaprojekt", "Schemaprojekt - Cockpit des Projekts.mmap"), "", False)
+        Assert.Equal("\Schemaprojekt - Eigenes Cockpit der Ausführung.mmap", project.CentralTopic.Hyperlink.Address)
+        Assert.Equal({"cs_ProcessURL"}, project.Range(MmRange.mmRangeAllTopics).First(Function(t) t.Text = "Vorbereiten eines Projekts").ControlStripTypes)
     End Sub
 
     <Fact>
