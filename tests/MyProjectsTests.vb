@@ -47,12 +47,6 @@ Public Class MyProjectsTests
         Return n.Text & "/" & n.ImageIndex & "/" & n.ForeColor.Name
     End Function
 
-    ''' <summary>A topic of a map file, read through a host of its own.</summary>
-    Private Shared Function TopicOf(ByVal map As String, ByVal text As String) As Topic
-        Dim doc = New Mindjet.MindManager.Interop.Application().Documents.Open(map, "", False)
-        Return doc.Range(MmRange.mmRangeAllTopics).First(Function(t) t.Text = text)
-    End Function
-
     Private Shared Function RibbonCaptions() As String
         Dim c As New Connect With {.cmdRefButton = New Command, .cmdNameButton = New Command, .cmdStatusButton = New Command}
         c.cmdRefButton.QueryEnabled() : c.cmdNameButton.QueryEnabled() : c.cmdStatusButton.QueryEnabled()

@@ -146,12 +146,11 @@ Public Class SchemaTests
         Dim maps = Directory.GetFiles(Path.Combine(ProjectRoot, "Schemaprojekt"), "*.mmap", SearchOption.AllDirectories)
         Assert.Contains(maps, Function(m) File.ReadAllText(m).Contains(Guide))
         ' The own cockpit keeps its file name behind the prefix, and the build runs through it.
-        Dim app As New Mindjet.MindManager.Interop.Application()
-        Dim own As Topic = app.Documents.Open(Path.Combine(ProjectRoot, "Schemaprojekt", "Schemaprojekt - Eigenes Cockpit der Ausführung.mmap"), "", False).CentralTopic
-        Assert.Equal({"Cockpit der Ausführung" & vbCrLf & "Schemaprojekt", "Eigener Zweig"}, {own.Text, own.SubTopics(0).Text})
-        Dim project As Document = app.Documents.Open(Path.Combine(ProjectRoot, "Schemaprojekt", "Schemaprojekt - Cockpit des Projekts.mmap"), "", False)
-        Assert.Equal("\Schemaprojekt - Eigenes Cockpit der Ausführung.mmap", project.CentralTopic.Hyperlink.Address)
-        Assert.Equal({"cs_ProcessURL"}, project.Range(MmRange.mmRangeAllTopics).First(Function(t) t.Text = "Vorbereiten eines Projekts").ControlStripTypes)
+        Dim own As Topic = TopicOf(Path.Combine(ProjectRoot, "Schemaprojekt", "Schemaprojekt - Eigenes Cockpit der Ausführung.mmap"), "Cockpit der Ausführung" & vbCrLf & "Schemaprojekt")
+        Assert.Equal({"True", "Eigener Zweig"}, {own.IsCentralTopic.ToString, own.SubTopics(0).Text})
+        Dim project As String = Path.Combine(ProjectRoot, "Schemaprojekt", "Schemaprojekt - Cockpit des Projekts.mmap")
+        Assert.Equal("\Schemaprojekt - Eigenes Cockpit der Ausführung.mmap", TopicOf(project, "Cockpit des Projekts" & vbCrLf & "Schemaprojekt").Hyperlink.Address)
+        Assert.Equal({"cs_ProcessURL"}, TopicOf(project, "Vorbereiten eines Projekts").ControlStripTypes)
     End Sub
 
     <Fact>

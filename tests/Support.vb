@@ -55,6 +55,12 @@ Friend Module Support
         Assert.Equal(0, Dialogs.Pending)
     End Sub
 
+    ''' <summary>A topic of a map file, read through a host of its own.</summary>
+    Public Function TopicOf(ByVal map As String, ByVal text As String) As Topic
+        Dim doc = New Mindjet.MindManager.Interop.Application().Documents.Open(map, "", False)
+        Return doc.Range(MmRange.mmRangeAllTopics).First(Function(t) t.Text = text)
+    End Function
+
     Public Function FindNode(ByVal nodes As TreeNodeCollection, ByVal text As String) As TreeNode
         For Each n As TreeNode In nodes
             If n.Text = text Then Return n
