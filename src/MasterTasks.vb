@@ -42,7 +42,9 @@ Module MasterTasks
             Dim oTopic As Topic
             Dim oNode As XmlNode
 
-            For Each oDoc In Connect.o_MM.Documents
+            ' The open maps are listed first, so closing one below skips none of the others.
+            Dim oDocs As List(Of Document) = Connect.o_MM.Documents.Cast(Of Document).ToList()
+            For Each oDoc In oDocs
                 For Each oTopic In oDoc.Range(MmRange.mmRangeAllTopics)
                     If oTopic.TopicLabel.ToString() <> "" Then
 
@@ -85,8 +87,8 @@ Module MasterTasks
 
                 Next
                 ' With only one map open, the tags are written into it but the map is neither
-                ' saved nor closed.
-                If Connect.o_MM.Documents.Count > 1 Then
+                ' saved nor closed. With several, each of them is saved and closed.
+                If oDocs.Count > 1 Then
                     oDoc.Save()
                     oDoc.Close()
                 End If
@@ -173,7 +175,7 @@ Module MasterTasks
             frmProps.RichTextBox1.Text = My.Settings.ProjectComments
 
             If frmProps.ShowDialog = Windows.Forms.DialogResult.OK Then
-
+                frmProps.Dispose()
             Else
                 frmProps.Dispose()
             End If
@@ -571,6 +573,7 @@ Module MasterTasks
             If cDoc.ShowDialog = Windows.Forms.DialogResult.OK Then
                 cDoc.Close()
             End If
+            cDoc.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & vbCrLf & ". Stack: " & ex.StackTrace)
             Exit Sub
@@ -971,9 +974,8 @@ Module MasterTasks
         Dim oTopic As Topic = oDoc.Selection.PrimaryTopic
 
         oTopic.Text = taskName
-        ' Every edit resets completion to 0, which lowers the health check and the progress
-        ' scores. Unlike editStage, the notes are not cleared before the Insert.
-        oTopic.Task.Complete = 0
+        ' The task's completion is kept. Unlike editStage, the notes are not cleared before the
+        ' Insert.
         oTopic.Task.Priority = taskPriority
         oTopic.Task.StartDate = taskStartDate
         oTopic.Task.DueDate = taskEndDate

@@ -430,6 +430,7 @@ Partial Module NewProject
             ' Any failure while opening, titling, saving or closing a map lands here, and the rest
             ' of the build is skipped.
             MsgBox(ex.Message & vbCrLf & vbCrLf & ". Stack: " & ex.StackTrace)
+            o_Proj_Progress.Close()
 
         End Try
 

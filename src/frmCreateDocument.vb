@@ -33,13 +33,12 @@ Public Class frmCreateDocument
 
         ' Fügen Sie Initialisierungen nach dem InitializeComponent()-Aufruf hinzufügen.
         Try
-            ' If the phase folder is missing, GetDirectories throws. The catch then skips all
-            ' setup below, so the lists stay empty and the buttons keep their designer state.
+            ' A missing phase folder counts as one without phases.
             Dim di As New IO.DirectoryInfo(stageDir)
             Dim aryDi() As IO.DirectoryInfo
             Dim diar2 As IO.DirectoryInfo
             Dim i As Integer = 0
-            aryDi = di.GetDirectories()
+            aryDi = If(di.Exists, di.GetDirectories(), New IO.DirectoryInfo() {})
             For Each diar2 In aryDi
                 ' Phase folder names are added after the designer's prompt item, which therefore
                 ' stays at index 0 in both combo boxes.
@@ -127,6 +126,7 @@ Public Class frmCreateDocument
 
             If openFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 savePath = openFileDialog1.FileName
+                openFileDialog1.Dispose()
             Else
                 openFileDialog1.Dispose()
                 Exit Sub
@@ -156,6 +156,7 @@ Public Class frmCreateDocument
 
             If openFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 savePath = openFileDialog1.FileName
+                openFileDialog1.Dispose()
             Else
                 openFileDialog1.Dispose()
                 Exit Sub
@@ -383,11 +384,10 @@ Public Class frmCreateDocument
             Else
                 Button3.Enabled = True
             End If
-            ' Assigning Text again raises TextChanged, so this trims one character per pass until
-            ' the text matches or is empty, with one message each time. Pasting "a/bc" removes
-            ' "c", "b" and "/" in turn and leaves "a".
+            ' Every character that does not pass is removed, with one message. Pasting "a/bc"
+            ' leaves "abc".
             If Not validFilenameCharsRegex.IsMatch(TextBox2.Text) AndAlso TextBox2.Text.Length > 0 Then
-                TextBox2.Text = TextBox2.Text.Substring(0, TextBox2.Text.Length - 1)
+                TextBox2.Text = System.Text.RegularExpressions.Regex.Replace(TextBox2.Text, "[^a-zA-Z0-9 _]", "")
                 MsgBox("Das von Ihnen benutzte Zeichen ist für einen Dateinamen nicht gültig. Bitte versuchen Sie es erneut.", MsgBoxStyle.Information, "OPTi-P2 Mitteilung")
             End If
         Catch ex As Exception
@@ -403,10 +403,9 @@ Public Class frmCreateDocument
             Else
                 Button9.Enabled = True
             End If
-            ' Same trimming loop as for TextBox2: each assignment raises TextChanged again until
-            ' the text matches or is empty.
+            ' Same removal as for TextBox2.
             If Not validFilenameCharsRegex.IsMatch(TextBox3.Text) AndAlso TextBox3.Text.Length > 0 Then
-                TextBox3.Text = TextBox3.Text.Substring(0, TextBox3.Text.Length - 1)
+                TextBox3.Text = System.Text.RegularExpressions.Regex.Replace(TextBox3.Text, "[^a-zA-Z0-9 _]", "")
                 MsgBox("Das von Ihnen benutzte Zeichen ist für einen Dateinamen nicht gültig. Bitte versuchen Sie es erneut.", MsgBoxStyle.Information, "OPTi-P2 Mitteilung")
             End If
         Catch ex As Exception
@@ -421,6 +420,7 @@ Public Class frmCreateDocument
             fd.Description = "Wählen Sie das Speicherverzeichnis Ihrer Projektdokumente aus!."
             If fd.ShowDialog = Windows.Forms.DialogResult.OK Then
                 TextBox1.Text = fd.SelectedPath
+                fd.Dispose()
             Else
                 fd.Dispose()
             End If
@@ -436,6 +436,7 @@ Public Class frmCreateDocument
             fd.RootFolder = Environment.SpecialFolder.Desktop
             If fd.ShowDialog = Windows.Forms.DialogResult.OK Then
                 TextBox4.Text = fd.SelectedPath
+                fd.Dispose()
             Else
                 fd.Dispose()
             End If

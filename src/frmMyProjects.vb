@@ -351,6 +351,7 @@ Public Class frmMyProjects
                         System.IO.File.Copy(strFile, strFile.Replace(strPath, BrowseFolder.SelectedPath))
                     Next
                     MsgBox("Das Backup für Ihr Projekt wurde durchgeführt")
+                    BrowseFolder.Dispose()
                 Else
                     BrowseFolder.Dispose()
                 End If

@@ -11,7 +11,7 @@ Public Class frmNewProject
     Private vProjectManagber As Boolean = False
     Private vDirectory As Boolean = False
     Private vButton As Boolean = False
-    Private RegexObj As New Regex("[<>:/\|?*]", RegexOptions.IgnoreCase)
+    Private RegexObj As New Regex("[<>:/\\|?*""]|^\s*$", RegexOptions.IgnoreCase)
 
     ' ===============================================================================================================================================================
     ' Form Methods ------------------------------------------------------------------------------------------------------------------------------------------------------
@@ -65,8 +65,8 @@ Public Class frmNewProject
 
     Private Sub txtProjectPrefixName_TextChanged(sender As Object, e As EventArgs) Handles txtProjectPrefixName.TextChanged
         Try
-            ' A name holding any character from the class turns off the next field, so the entries
-            ' unlock in order.
+            ' A name holding any character from the class, or an empty or blank name, turns off the
+            ' next field, so the entries unlock in order.
             If RegexObj.IsMatch(txtProjectPrefixName.Text) Then
                 txtProjectManager.Enabled = False
                 vRegEx = False
@@ -105,8 +105,8 @@ Public Class frmNewProject
     Private Sub txtProjectSaveLocation_TextChanged(sender As Object, e As EventArgs) Handles txtProjectSaveLocation.TextChanged
         Try
             ' Relative text such as the placeholder resolves against the current directory. An
-            ' empty path throws and is caught below.
-            If (New System.IO.DirectoryInfo(txtProjectSaveLocation.Text).Exists) Then
+            ' empty or invalid path counts as missing.
+            If System.IO.Directory.Exists(txtProjectSaveLocation.Text) Then
                 dtpPlannedStartDate.Enabled = True
                 vDirectory = True
                 ValidateForm()
@@ -122,12 +122,15 @@ Public Class frmNewProject
 
     Private Sub dtpPlannedStartDate_ValueChanged(sender As Object, e As EventArgs) Handles dtpPlannedStartDate.ValueChanged
         Try
-            ' This sets no flag and does not call ValidateForm; a start before today only locks
-            ' the end date picker.
+            ' A start before today locks the end date picker and the create button; otherwise the
+            ' end date is checked again against the new start.
             If dtpPlannedStartDate.Value >= Date.Today Then
                 dtpPlannedEndDate.Enabled = True
+                dtpPlannedEndDate_ValueChanged(sender, e)
             Else
                 dtpPlannedEndDate.Enabled = False
+                vButton = False
+                ValidateForm()
             End If
         Catch ex As Exception
             m_HandleError.HandleError("Error: " & ex.Message & ". Stack: " & ex.StackTrace)

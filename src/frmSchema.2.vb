@@ -191,7 +191,7 @@ Partial Public Class frmSchema
                             Case "dA20"
                                 dA20_Name = SubNode.Attributes("Name").Value.ToString
                                 dA20_Path = SubNode.Attributes("Path").Value.ToString
-                                dA2_BookMark = SubNode.Attributes("BookMark").Value.ToString
+                                dA20_BookMark = SubNode.Attributes("BookMark").Value.ToString
                                 dA20_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
                                 dA20_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
                                 newNode.ImageIndex = 2

@@ -123,20 +123,23 @@ Partial Public Class frmSchema
                         TextBox2.Text = dAX2_Path
                         TextBox3.Text = dAX2_OGCGuidance
                         TextBox4.Text = dAX2_UserGuidance
-                    ' Path nodes have a name and a path but no official guidance, so TextBox3
-                    ' shows "n/a" in place of a value.
+                    ' Path nodes have a name and a path but no guidance, so TextBox3 and TextBox4
+                    ' show "n/a" in place of a value.
                     Case "path1"
                         TextBox1.Text = path1_Name
                         TextBox2.Text = path1_Path
                         TextBox3.Text = "n/a"
+                        TextBox4.Text = "n/a"
                     Case "path2"
                         TextBox1.Text = path2_Name
                         TextBox2.Text = path2_Path
                         TextBox3.Text = "n/a"
+                        TextBox4.Text = "n/a"
                     Case "path3"
                         TextBox1.Text = path3_Name
                         TextBox2.Text = path3_Path
                         TextBox3.Text = "n/a"
+                        TextBox4.Text = "n/a"
                     ' Process nodes have no path, so TextBox2 shows "n/a". Name and both guidance
                     ' boxes come from the Process fields with the same number, so "Process3" reads
                     ' the Process3_ fields.

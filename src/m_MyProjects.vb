@@ -114,6 +114,7 @@ Module m_MyProjects
             Else
                 oMyProjectsFrm.Close()
             End If
+            oMyProjectsFrm.Dispose()
 
         Catch ex As Exception
             MsgBox(ex.Message & vbNewLine & vbNewLine & ". Stack: " & ex.StackTrace)

@@ -232,6 +232,7 @@ Public Class ogcGuidance
             If FrmDialog.ShowDialog() = DialogResult.OK Then
                 FrmDialog.Close()
             End If
+            FrmDialog.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & vbCrLf & ". Stack: " & ex.StackTrace)
         End Try

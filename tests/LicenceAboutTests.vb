@@ -135,15 +135,27 @@ Public Class LicenceAboutTests
     Public Sub NewDocumentWithoutProjectReportsErrorWithSystemDetails()
         NewHost()
         Dim report As String = Nothing
-        Dialogs.Expect(Of frmError)(Sub(f)
-                                        report = f.txtBoxErrorMessage.Text
-                                        f.btnOK.PerformClick()
-                                    End Sub)
-        Dialogs.Expect(Of frmCreateDocument)(Sub(f) f.Close())
+        Dim stages As Object() = Nothing
+        Dim missing As String = Path.Combine(ProjectRoot, "Fehlt")
+        Dialogs.Expect(Of frmCreateDocument)(Sub(f)
+                                                 ' Without a project there is no phase folder: the stage choice is locked.
+                                                 stages = {f.ComboBox1.Enabled, f.ComboBox1.Text}
+                                                 f.ListBox1.SelectedItem = "Besprechungsprotokoll.doc"
+                                                 f.RadioButton1.Checked = True
+                                                 f.TextBox1.Text = missing
+                                                 f.TextBox2.Text = "Sitzung"
+                                                 Dialogs.Expect(Of frmError)(Sub(e)
+                                                                                 report = e.txtBoxErrorMessage.Text
+                                                                                 e.btnOK.PerformClick()
+                                                                             End Sub)
+                                                 f.Button3.PerformClick()
+                                                 f.Close()
+                                             End Sub)
         Call New Connect().c_NEwDoc_Click()
         Assert.Equal(0, Dialogs.Pending)
+        Assert.Equal(New Object() {False, "Es existieren keine Projektstages/-phasen"}, stages)
         Assert.StartsWith("Error: ", report)
-        Assert.Contains("Phasenplaene", report)
+        Assert.Contains("Fehlt", report)
         Assert.Contains("Major Version= " & Environment.OSVersion.Version.Major, report)
         Assert.Contains("Platform String = " & Environment.OSVersion.VersionString, report)
     End Sub
@@ -157,7 +169,7 @@ Public Class LicenceAboutTests
     End Function
 
     <Fact>
-    Public Sub TagMapsTagsLabelledTopicsAndSavesAllButLastOfSeveralMaps()
+    Public Sub TagMapsTagsLabelledTopicsAndSavesAndClosesEachOfSeveralMaps()
         Dim host = NewHost()
         Dim first As Document = OpenMap("Plan", "Vorbereitung", "Notiz")
         Dim second As Document = OpenMap("Phase", "Aktivitaet")
@@ -167,13 +179,12 @@ Public Class LicenceAboutTests
         MasterTasks.TagMaps()
         Assert.Equal(0, Dialogs.Pending)
         Assert.Contains("Tagging complete", Dialogs.Seen(0))
-        ' The first map is saved and closed; the last one stays open, tagged but not saved.
-        Assert.Equal({"Phase.mmap"}, host.Documents.Cast(Of Document).Select(Function(d) d.Name).ToArray())
-        Dim active As Topic = second.CentralTopic.SubTopics(0)
+        ' Each map, the last one too, is saved and closed.
+        Assert.Equal(0, host.Documents.Count)
+        Dim active As Topic = host.Documents.Open(second.FullName).CentralTopic.SubTopics(0)
         Assert.Equal("15-4-1.html", active(Brimevia).GetAttributeValue("OGCURL"))
         Assert.Equal("Aktivitaet 15-4-1.mmap", active(Brimevia).GetAttributeValue("LinkedMap"))
         Assert.Equal("Previous Activity", active(Brimevia).GetAttributeValue("Type"))
-        Assert.DoesNotContain(Brimevia, IO.File.ReadAllText(second.FullName))
         Dim saved As Document = host.Documents.Open(first.FullName)
         Assert.Equal("_a1", saved.CentralTopic.SubTopics(0)(Brimevia).GetAttributeValue("TopicId"))
         Assert.Equal("12.html", saved.CentralTopic.SubTopics(0)(Brimevia).GetAttributeValue("OGCURL"))

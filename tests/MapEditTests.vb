@@ -116,6 +116,8 @@ Public Class MapEditTests
             Assert.Equal("True|False", Shown)
         Next
 
+        ' The user marks Task 2 done in the host; editing it keeps it done.
+        Child(stage, "Task 2").Task.Complete = 100
         doc.Selection.Set(Child(stage, "Task 2"))
         Dialogs.Expect(Of frmTask)(Sub(f)
                                        Shown = String.Join("|", f.RadioButton1.Checked, f.RadioButton2.Enabled, f.TextBox1.Text, f.cmbtaskPriority.Text,
@@ -144,7 +146,7 @@ Public Class MapEditTests
                                                      t.Task.DueDate.ToString("yyyy-MM-dd"), t.Task.GetDuration(t.Task.DurationUnit),
                                                      t.Task.DurationUnit, t.Task.Resources, t.Notes.Text)
         Assert.Equal({"Task 1|0|mmTaskPriority1|2024-03-01|2024-04-01|1.5|mmDurationUnitHour|Team 1|Notiz 1",
-                      "Task 2b|0|mmTaskPriority9|2024-05-06|2024-06-07|4|mmDurationUnitWeek|Team X|Notiz 2 ergänzt"},
+                      "Task 2b|100|mmTaskPriority9|2024-05-06|2024-06-07|4|mmDurationUnitWeek|Team X|Notiz 2 ergänzt"},
                      stage.SubTopics.Select(read))
 
         doc.Selection.Set(Child(stage, "Task 1"))

@@ -130,6 +130,33 @@ Public Class MyProjectsTests
     End Sub
 
     <Fact>
+    Public Sub NewEnablesCreateOnlyWhileEveryEntryHolds()
+        NewHost()
+        Dim enabled As New List(Of Boolean)
+        ShowList(Sub(f) f.btnNew.PerformClick(),
+                 Sub() Dialogs.Expect(Of frmNewProject)(Sub(f)
+                                                            Dim check = Sub() enabled.Add(f.btnCreateProject.Enabled)
+                                                            f.txtProjectPrefixName.Text = "Gamma"
+                                                            f.txtProjectManager.Text = "Max Muster"
+                                                            f.txtProjectSaveLocation.Text = ProjectRoot
+                                                            f.cboProjectType.SelectedIndex = 0
+                                                            check()
+                                                            f.txtProjectPrefixName.Text = "" : check()
+                                                            f.txtProjectPrefixName.Text = "  " : check()
+                                                            f.txtProjectPrefixName.Text = "Gamma"
+                                                            f.txtProjectSaveLocation.Text = "" : check()
+                                                            f.txtProjectSaveLocation.Text = ProjectRoot
+                                                            f.dtpPlannedStartDate.Value = Date.Today.AddDays(5) : check()
+                                                            f.dtpPlannedStartDate.Value = Date.Today.AddDays(-1) : check()
+                                                            f.dtpPlannedStartDate.Value = Date.Today : check()
+                                                            f.Cancel.PerformClick()
+                                                        End Sub))
+        ' Valid; prefix deleted; blank prefix; location cleared; start after the end; start in the past; valid again.
+        Assert.Equal({True, False, False, False, False, False, True}, enabled)
+        Assert.Empty(Directory.GetDirectories(ProjectRoot))
+    End Sub
+
+    <Fact>
     Public Sub NewShowsProgressWhileBuildingAndGoesOnPastAMissingSubMap()
         NewHost()
         File.Delete(Path.Combine(Support, "Aktivitaet 15-4-2.mmap"))

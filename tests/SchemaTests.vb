@@ -63,7 +63,7 @@ Public Class SchemaTests
     Public Sub ViewListsSchemasAndShowsClickedEntry()
         NewHost()
         Dim items As String() = Nothing, caption As String = Nothing, counts As Integer() = Nothing
-        Dim boxes As String() = Nothing, locked As Boolean
+        Dim boxes As String() = Nothing, locked As Boolean, pathBoxes As String() = Nothing
         WithSchemaDialog(Sub(f)
                              items = f.cboSelectSchema.Items.Cast(Of String).ToArray()
                              f.cboSelectSchema.SelectedIndex = 0
@@ -72,12 +72,17 @@ Public Class SchemaTests
                              ClickNode(f, "Business Case")
                              boxes = {f.TextBox1.Text, f.TextBox2.Text, f.TextBox3.Text, f.TextBox4.Text}
                              locked = Not f.TextBox1.Enabled AndAlso Not f.Apply.Enabled
+                             ClickNode(f, "Vorbereiten eines Projekts")
+                             ClickNode(f, "Cockpit der Ausführung")
+                             pathBoxes = {f.TextBox1.Text, f.TextBox2.Text, f.TextBox3.Text, f.TextBox4.Text}
                          End Sub)
         Assert.Equal({"Default"}, items)
         Assert.Equal("Aktuelles Schema - Default", caption)
         Assert.Equal({40, 19, 7, 3}, counts)
         Assert.Equal({"Business Case", "*", "*", "*"}, boxes)
         Assert.True(locked)
+        ' A path node has no guidance of its own and shows none from the node clicked before.
+        Assert.Equal({"Cockpit der Ausführung", "*", "n/a", "n/a"}, pathBoxes)
     End Sub
 
     <Fact>

@@ -102,6 +102,10 @@ Module MCheckForUpdates
             ' all return False.
             HttpWebResponse = HttpWebRequest.GetResponse
             Return True
+        Catch ex As WebException
+            ' An error status carries its own response, which holds the connection as well.
+            If ex.Response IsNot Nothing Then ex.Response.Close()
+            Return False
         Catch ex As Exception
             Return False
         Finally
