@@ -1,4 +1,0 @@
-Partial Class frmOGCTpane
-    Inherits System.Windows.Forms.Form
-
-End Class
