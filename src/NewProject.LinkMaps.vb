@@ -25,20 +25,20 @@ Partial Module NewProject
             ' changes remain even if opening or tagging fails below.
             Connect.add_cs_ActivityURL(mTopic)     'Add Cross Reference task to original map topic under which the linkedmap sub map is created
             ' The link is relative and starts at the "Project Framework" folder. If it names a
-            ' different file than the one opened at 25, the caller's topic will point to a map
+            ' different file than the one opened below, the caller's topic will point to a map
             ' other than the one prepared here.
             mTopic.CreateHyperlink("\Project Framework\" + Connect.ProjectPrefixName + " - " + LinkedMap)  'Add Hyper link from the Link Activity to linked map in sub folder
             ' Write permission is asserted for exactly the sub-map file. The full path here, the
-            ' path opened at 25 and the relative link at 21 must name the same file. Example:
+            ' path opened below and the relative link above must name the same file. Example:
             ' ProjectSaveLOcation "D:\Projekte", ProjectPrefixName "P1" and LinkedMap "Plan" give
             ' "D:\Projekte\P1\Project Framework\P1 - Plan".
             Dim FileIOPermission = New System.Security.Permissions.FileIOPermission(Security.Permissions.FileIOPermissionAccess.Write, ProjectLocation + "\Project Framework\" + Connect.ProjectPrefixName + " - " + LinkedMap)
-            ' The assertion holds for this method's stack frame until RevertAll at 703 or until
+            ' The assertion holds for this method's stack frame until RevertAll at the end or until
             ' the method returns.
             FileIOPermission.Assert()
 
             ' LinkedMap is used as the file name exactly as given, so it must include any
-            ' extension the file has. Only the cockpit name at 28 adds ".mmap" itself.
+            ' extension the file has. Only the cockpit name in BuildFramework adds ".mmap" itself.
             Dim LinkedMapDoc = Connect.o_MM.Documents.Open(ProjectLocation + "\Project Framework\" + Connect.ProjectPrefixName + " - " + LinkedMap)  'Get Linked map as a document object
             ' The central topic of the sub-map gets the same activity marker as the caller's
             ' topic, so both ends of the link carry it.
@@ -63,14 +63,14 @@ Partial Module NewProject
                 If mTopic.HasAttributesNamespace("http://www.brimevia.co.uk") = True Then
 
                     ' intTopicID holds the TopicId text, which is compared with string ids such as
-                    ' "_a1t1" at 163.
+                    ' "_a1t1" below.
                     Dim intTopicID As String = mTopic.Attributes("http://www.brimevia.co.uk").GetAttributeValue("TopicId")
                     Dim strDocumentID As String = mTopic.Attributes("http://www.brimevia.co.uk").GetAttributeValue("DocId")
                     Dim strFolderID As String = mTopic.Attributes("http://www.brimevia.co.uk").GetAttributeValue("FolderId")
                     ' strThisLinkedMap is used only by the LM1 and LM2 cases, which pass it to
                     ' AttachMaps or AttachMapsNav.
                     Dim strThisLinkedMap As String = mTopic.Attributes("http://www.brimevia.co.uk").GetAttributeValue("LinkedMap")
-                    ' tType is checked after both id selects, at 659.
+                    ' tType is checked after both id selects.
                     tType = mTopic.Attributes("http://www.brimevia.co.uk").GetAttributeValue("Type")
                     Dim strOGCURL = mTopic.Attributes("http://www.brimevia.co.uk").GetAttributeValue("OGCURL")
                     Dim struserURL = mTopic.Attributes("http://www.brimevia.co.uk").GetAttributeValue("UserURL")
@@ -467,8 +467,8 @@ Partial Module NewProject
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity40ug)
                             End If
-                        ' Ids with a "-n" suffix fall into two groups. Those down to 616 get a
-                        ' folder link and those from 617 get a new-document marker. Matching is on
+                        ' Ids with a "-n" suffix fall into two groups. Those down to _a7t3-7 get a
+                        ' folder link and those from _a2t4-11 get a new-document marker. Matching is on
                         ' the whole text, so an unlisted id such as _a4t8-1 matches neither
                         ' _a4t8-11 nor _a4t8-12. Every folder case writes FolderURL first and then
                         ' adds the marker. FolderURL always ends with a backslash: ProjectLocation
@@ -786,20 +786,20 @@ Partial Module NewProject
             Next
 
             ' Save comes before Close, so the markers, attributes and cleared labels set above are
-            ' written to the sub-map file. The caller's map, changed at 20 and 21, is not saved
+            ' written to the sub-map file. The caller's map, changed at the start, is not saved
             ' here.
             LinkedMapDoc.Save()
             LinkedMapDoc.Close()
             ' Drops this method's reference to the closed document.
             LinkedMapDoc = Nothing
-            ' Removes the assertion made at 23. It is reached only when every step above
+            ' Removes the assertion made at the start. It is reached only when every step above
             ' succeeded.
             System.Security.CodeAccessPermission.RevertAll()
         Catch ex As Exception
-            ' Any exception in the block, such as a failure to open the sub-map at 25, is shown in
+            ' Any exception in the block, such as a failure to open the sub-map, is shown in
             ' a message box and not rethrown, so the method returns normally either way. Every
             ' step after the failing one is skipped, including Save, Close and RevertAll. The
-            ' marker and link already added to the caller's topic at 20 and 21 stay in place.
+            ' marker and link already added to the caller's topic at the start stay in place.
             MsgBox(ex.Message & vbCrLf & vbCrLf & ". Stack: " & ex.StackTrace)
         End Try
 
