@@ -55,16 +55,16 @@ Module MasterTasks
                             ' abandons the tagging of every document still left.
                             If oNode.Attributes.Item("TopicId").Value = oTopic.TopicLabel.ToString() Then
 
-                                Dim TopicId As String = oNode.Attributes.Item("TopicId").Value.ToString
-                                Dim DocId As String = oNode.Attributes.Item("DocId").Value.ToString
-                                Dim FolderId As String = oNode.Attributes.Item("FolderId").Value.ToString
-                                Dim OGCURL As String = oNode.Attributes.Item("OGCURL").Value.ToString
-                                Dim UserURL As String = oNode.Attributes.Item("UserURL").Value.ToString
-                                Dim TriggerId As String = oNode.Attributes.Item("TriggerId").Value.ToString
-                                Dim LinkedMap As String = oNode.Attributes.Item("LinkedMap").Value.ToString
-                                Dim DocURL As String = oNode.Attributes.Item("DocURL").Value.ToString
-                                Dim FolderURL As String = oNode.Attributes.Item("FolderURL").Value.ToString
-                                Dim Type As String = oNode.Attributes.Item("Type").Value.ToString
+                                Dim TopicId As String = oNode.Attributes.Item("TopicId").Value
+                                Dim DocId As String = oNode.Attributes.Item("DocId").Value
+                                Dim FolderId As String = oNode.Attributes.Item("FolderId").Value
+                                Dim OGCURL As String = oNode.Attributes.Item("OGCURL").Value
+                                Dim UserURL As String = oNode.Attributes.Item("UserURL").Value
+                                Dim TriggerId As String = oNode.Attributes.Item("TriggerId").Value
+                                Dim LinkedMap As String = oNode.Attributes.Item("LinkedMap").Value
+                                Dim DocURL As String = oNode.Attributes.Item("DocURL").Value
+                                Dim FolderURL As String = oNode.Attributes.Item("FolderURL").Value
+                                Dim Type As String = oNode.Attributes.Item("Type").Value
 
                                 ' RefreshProperties reads TopicId back under this same namespace
                                 ' key, so the two must stay identical.
@@ -746,7 +746,7 @@ Module MasterTasks
                 frmStages.TextBox1.Text = oTopic.Notes.Text.ToString
                 ' Captures the stage title before the dialog can change it, so that editStage and
                 ' deleteStage can still find the existing folder.
-                DirName = frmStages.TextBox3.Text.ToString
+                DirName = frmStages.TextBox3.Text
             ElseIf oDoc.Selection.PrimaryTopic.IsCentralTopic Then
                 frmStages.RadioButton2.Checked = True
                 frmStages.RadioButton1.Enabled = False
@@ -761,8 +761,8 @@ Module MasterTasks
                     Call createStage()
                 End If
                 If frmStages.RadioButton1.Checked = True Then
-                    stageName = frmStages.TextBox3.Text.ToString
-                    stageComments = frmStages.TextBox1.Text.ToString
+                    stageName = frmStages.TextBox3.Text
+                    stageComments = frmStages.TextBox1.Text
                     Call editStage()
                 End If
                 If frmStages.RadioButton3.Checked = True Then
@@ -1049,8 +1049,8 @@ Module MasterTasks
 
             For Each oReportNode In My_Root.ChildNodes
                 If oReportNode.Attributes.Item("ProjectPrefixName").Value <> "" Then
-                    Dim prefix As String = oReportNode.Attributes.Item("ProjectPrefixName").Value.ToString
-                    Dim projLoc As String = oReportNode.Attributes.Item("ProjectSaveLocation").Value.ToString
+                    Dim prefix As String = oReportNode.Attributes.Item("ProjectPrefixName").Value
+                    Dim projLoc As String = oReportNode.Attributes.Item("ProjectSaveLocation").Value
                     ' This is the same path pattern RefreshProperties opens, so a green node means
                     ' that map exists.
                     Dim fileName As String = projLoc & "\" & prefix & "\" & prefix & " - Cockpit des Projekts.mmap"

@@ -44,9 +44,9 @@ Partial Module NewProject
         Dim RootNode As XmlNode = ndXml.SelectSingleNode("MySchemas")
         Try
             For Each nodeSchema As XmlNode In RootNode.ChildNodes
-                If nodeSchema.Attributes("Name").Value.ToString = ProjectSchema Then
+                If nodeSchema.Attributes("Name").Value = ProjectSchema Then
                     For Each node As XmlNode In nodeSchema.ChildNodes
-                        Dim DocumentPath As String = node.Attributes("Path").Value.ToString
+                        Dim DocumentPath As String = node.Attributes("Path").Value
                         If File.Exists(DocumentPath) = False AndAlso DocumentPath <> "*" Then
                             AllDocumentsExisting = False
                         End If

@@ -56,7 +56,7 @@ Partial Module NewProject
 
                         ' If two schema entries share the same Name, both are applied in document
                         ' order, so values from the later one overwrite the earlier one.
-                        If node.Attributes("Name").Value.ToString = Connect.ProjectSchema Then
+                        If node.Attributes("Name").Value = Connect.ProjectSchema Then
 
                             ' Each entry inside the matched schema must carry an Id attribute. The
                             ' Id picks which module variables it fills.
@@ -72,230 +72,230 @@ Partial Module NewProject
                                         ' are read on every entry and must be present, even if
                                         ' only as "*".
                                         If Not nodes.Attributes("Path").Value = "*" Then
-                                            dA1 = nodes.Attributes("Path").Value.ToString
-                                            dA1bm = nodes.Attributes("BookMark").Value.ToString
+                                            dA1 = nodes.Attributes("Path").Value
+                                            dA1bm = nodes.Attributes("BookMark").Value
                                         End If
                                         If Not nodes.Attributes("OGCGuidance").Value = "*" Then
-                                            dA1og = nodes.Attributes("OGCGuidance").Value.ToString
+                                            dA1og = nodes.Attributes("OGCGuidance").Value
                                         End If
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            dA1ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            dA1ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "dA2"
                                         If Not nodes.Attributes("Path").Value = "*" Then
-                                            dA2 = nodes.Attributes("Path").Value.ToString
-                                            dA2bm = nodes.Attributes("BookMark").Value.ToString
+                                            dA2 = nodes.Attributes("Path").Value
+                                            dA2bm = nodes.Attributes("BookMark").Value
                                         End If
                                         If Not nodes.Attributes("OGCGuidance").Value = "*" Then
-                                            dA2og = nodes.Attributes("OGCGuidance").Value.ToString
+                                            dA2og = nodes.Attributes("OGCGuidance").Value
                                         End If
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            dA2ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            dA2ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "dA4"
                                         If Not nodes.Attributes("Path").Value = "*" Then
-                                            dA4 = nodes.Attributes("Path").Value.ToString
-                                            dA4bm = nodes.Attributes("BookMark").Value.ToString
+                                            dA4 = nodes.Attributes("Path").Value
+                                            dA4bm = nodes.Attributes("BookMark").Value
                                         End If
                                         If Not nodes.Attributes("OGCGuidance").Value = "*" Then
-                                            dA4og = nodes.Attributes("OGCGuidance").Value.ToString
+                                            dA4og = nodes.Attributes("OGCGuidance").Value
                                         End If
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            dA4ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            dA4ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "dA6"
                                         If Not nodes.Attributes("Path").Value = "*" Then
-                                            dA6 = nodes.Attributes("Path").Value.ToString
-                                            dA6bm = nodes.Attributes("BookMark").Value.ToString
+                                            dA6 = nodes.Attributes("Path").Value
+                                            dA6bm = nodes.Attributes("BookMark").Value
                                         End If
                                         If Not nodes.Attributes("OGCGuidance").Value = "*" Then
-                                            dA6og = nodes.Attributes("OGCGuidance").Value.ToString
+                                            dA6og = nodes.Attributes("OGCGuidance").Value
                                         End If
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            dA6ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            dA6ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "dA7"
                                         If Not nodes.Attributes("Path").Value = "*" Then
-                                            dA7 = nodes.Attributes("Path").Value.ToString
-                                            dA7bm = nodes.Attributes("BookMark").Value.ToString
+                                            dA7 = nodes.Attributes("Path").Value
+                                            dA7bm = nodes.Attributes("BookMark").Value
                                         End If
                                         If Not nodes.Attributes("OGCGuidance").Value = "*" Then
-                                            dA7og = nodes.Attributes("OGCGuidance").Value.ToString
+                                            dA7og = nodes.Attributes("OGCGuidance").Value
                                         End If
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            dA7ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            dA7ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "dA8"
                                         If Not nodes.Attributes("Path").Value = "*" Then
-                                            dA8 = nodes.Attributes("Path").Value.ToString
-                                            dA8bm = nodes.Attributes("BookMark").Value.ToString
+                                            dA8 = nodes.Attributes("Path").Value
+                                            dA8bm = nodes.Attributes("BookMark").Value
                                         End If
                                         If Not nodes.Attributes("OGCGuidance").Value = "*" Then
-                                            dA8og = nodes.Attributes("OGCGuidance").Value.ToString
+                                            dA8og = nodes.Attributes("OGCGuidance").Value
                                         End If
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            dA8ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            dA8ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "dA12"
                                         If Not nodes.Attributes("Path").Value = "*" Then
-                                            dA12 = nodes.Attributes("Path").Value.ToString
-                                            dA12bm = nodes.Attributes("BookMark").Value.ToString
+                                            dA12 = nodes.Attributes("Path").Value
+                                            dA12bm = nodes.Attributes("BookMark").Value
                                         End If
                                         If Not nodes.Attributes("OGCGuidance").Value = "*" Then
-                                            dA12og = nodes.Attributes("OGCGuidance").Value.ToString
+                                            dA12og = nodes.Attributes("OGCGuidance").Value
                                         End If
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            dA12ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            dA12ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "dA14"
                                         If Not nodes.Attributes("Path").Value = "*" Then
-                                            dA14 = nodes.Attributes("Path").Value.ToString
-                                            dA14bm = nodes.Attributes("BookMark").Value.ToString
+                                            dA14 = nodes.Attributes("Path").Value
+                                            dA14bm = nodes.Attributes("BookMark").Value
                                         End If
                                         If Not nodes.Attributes("OGCGuidance").Value = "*" Then
-                                            dA14og = nodes.Attributes("OGCGuidance").Value.ToString
+                                            dA14og = nodes.Attributes("OGCGuidance").Value
                                         End If
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            dA14ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            dA14ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "dA16"
                                         If Not nodes.Attributes("Path").Value = "*" Then
-                                            dA16 = nodes.Attributes("Path").Value.ToString
-                                            dA16bm = nodes.Attributes("BookMark").Value.ToString
+                                            dA16 = nodes.Attributes("Path").Value
+                                            dA16bm = nodes.Attributes("BookMark").Value
                                         End If
                                         If Not nodes.Attributes("OGCGuidance").Value = "*" Then
-                                            dA16og = nodes.Attributes("OGCGuidance").Value.ToString
+                                            dA16og = nodes.Attributes("OGCGuidance").Value
                                         End If
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            dA16ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            dA16ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "dA18"
                                         If Not nodes.Attributes("Path").Value = "*" Then
-                                            dA18 = nodes.Attributes("Path").Value.ToString
-                                            dA18bm = nodes.Attributes("BookMark").Value.ToString
+                                            dA18 = nodes.Attributes("Path").Value
+                                            dA18bm = nodes.Attributes("BookMark").Value
                                         End If
                                         If Not nodes.Attributes("OGCGuidance").Value = "*" Then
-                                            dA18og = nodes.Attributes("OGCGuidance").Value.ToString
+                                            dA18og = nodes.Attributes("OGCGuidance").Value
                                         End If
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            dA18ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            dA18ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "dA19"
                                         If Not nodes.Attributes("Path").Value = "*" Then
-                                            dA19 = nodes.Attributes("Path").Value.ToString
-                                            dA19bm = nodes.Attributes("BookMark").Value.ToString
+                                            dA19 = nodes.Attributes("Path").Value
+                                            dA19bm = nodes.Attributes("BookMark").Value
                                         End If
                                         If Not nodes.Attributes("OGCGuidance").Value = "*" Then
-                                            dA19og = nodes.Attributes("OGCGuidance").Value.ToString
+                                            dA19og = nodes.Attributes("OGCGuidance").Value
                                         End If
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            dA19ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            dA19ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "dA20"
                                         If Not nodes.Attributes("Path").Value = "*" Then
-                                            dA20 = nodes.Attributes("Path").Value.ToString
-                                            dA20bm = nodes.Attributes("BookMark").Value.ToString
+                                            dA20 = nodes.Attributes("Path").Value
+                                            dA20bm = nodes.Attributes("BookMark").Value
                                         End If
                                         If Not nodes.Attributes("OGCGuidance").Value = "*" Then
-                                            dA20og = nodes.Attributes("OGCGuidance").Value.ToString
+                                            dA20og = nodes.Attributes("OGCGuidance").Value
                                         End If
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            dA20ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            dA20ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "dA21"
                                         If Not nodes.Attributes("Path").Value = "*" Then
-                                            dA21 = nodes.Attributes("Path").Value.ToString
-                                            dA21bm = nodes.Attributes("BookMark").Value.ToString
+                                            dA21 = nodes.Attributes("Path").Value
+                                            dA21bm = nodes.Attributes("BookMark").Value
                                         End If
                                         If Not nodes.Attributes("OGCGuidance").Value = "*" Then
-                                            dA21og = nodes.Attributes("OGCGuidance").Value.ToString
+                                            dA21og = nodes.Attributes("OGCGuidance").Value
                                         End If
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            dA21ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            dA21ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "dA22"
                                         If Not nodes.Attributes("Path").Value = "*" Then
-                                            dA22 = nodes.Attributes("Path").Value.ToString
-                                            dA22bm = nodes.Attributes("BookMark").Value.ToString
+                                            dA22 = nodes.Attributes("Path").Value
+                                            dA22bm = nodes.Attributes("BookMark").Value
                                         End If
                                         If Not nodes.Attributes("OGCGuidance").Value = "*" Then
-                                            dA22og = nodes.Attributes("OGCGuidance").Value.ToString
+                                            dA22og = nodes.Attributes("OGCGuidance").Value
                                         End If
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            dA22ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            dA22ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "dA23"
                                         If Not nodes.Attributes("Path").Value = "*" Then
-                                            dA23 = nodes.Attributes("Path").Value.ToString
-                                            dA23bm = nodes.Attributes("BookMark").Value.ToString
+                                            dA23 = nodes.Attributes("Path").Value
+                                            dA23bm = nodes.Attributes("BookMark").Value
                                         End If
                                         If Not nodes.Attributes("OGCGuidance").Value = "*" Then
-                                            dA23og = nodes.Attributes("OGCGuidance").Value.ToString
+                                            dA23og = nodes.Attributes("OGCGuidance").Value
                                         End If
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            dA23ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            dA23ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "dA24"
                                         If Not nodes.Attributes("Path").Value = "*" Then
-                                            dA24 = nodes.Attributes("Path").Value.ToString
-                                            dA24bm = nodes.Attributes("BookMark").Value.ToString
+                                            dA24 = nodes.Attributes("Path").Value
+                                            dA24bm = nodes.Attributes("BookMark").Value
                                         End If
                                         If Not nodes.Attributes("OGCGuidance").Value = "*" Then
-                                            dA24og = nodes.Attributes("OGCGuidance").Value.ToString
+                                            dA24og = nodes.Attributes("OGCGuidance").Value
                                         End If
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            dA24ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            dA24ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "dA25"
                                         If Not nodes.Attributes("Path").Value = "*" Then
-                                            dA25 = nodes.Attributes("Path").Value.ToString
-                                            dA25bm = nodes.Attributes("BookMark").Value.ToString
+                                            dA25 = nodes.Attributes("Path").Value
+                                            dA25bm = nodes.Attributes("BookMark").Value
                                         End If
                                         If Not nodes.Attributes("OGCGuidance").Value = "*" Then
-                                            dA25og = nodes.Attributes("OGCGuidance").Value.ToString
+                                            dA25og = nodes.Attributes("OGCGuidance").Value
                                         End If
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            dA25ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            dA25ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "dAX1"
                                         If Not nodes.Attributes("Path").Value = "*" Then
-                                            dAX1 = nodes.Attributes("Path").Value.ToString
-                                            dAX1bm = nodes.Attributes("BookMark").Value.ToString
+                                            dAX1 = nodes.Attributes("Path").Value
+                                            dAX1bm = nodes.Attributes("BookMark").Value
                                         End If
                                         If Not nodes.Attributes("OGCGuidance").Value = "*" Then
-                                            dAX1og = nodes.Attributes("OGCGuidance").Value.ToString
+                                            dAX1og = nodes.Attributes("OGCGuidance").Value
                                         End If
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            dAX1ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            dAX1ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "dAX2"
                                         If Not nodes.Attributes("Path").Value = "*" Then
-                                            dAX2 = nodes.Attributes("Path").Value.ToString
-                                            dAX2bm = nodes.Attributes("BookMark").Value.ToString
+                                            dAX2 = nodes.Attributes("Path").Value
+                                            dAX2bm = nodes.Attributes("BookMark").Value
                                         End If
                                         If Not nodes.Attributes("OGCGuidance").Value = "*" Then
-                                            dAX2og = nodes.Attributes("OGCGuidance").Value.ToString
+                                            dAX2og = nodes.Attributes("OGCGuidance").Value
                                         End If
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            dAX2ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            dAX2ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     ' The path1 to path3 entries read only Path and BookMark.
@@ -305,57 +305,57 @@ Partial Module NewProject
                                             ' This is only the source location. The file is copied
                                             ' to the project root further down under its own file
                                             ' name.
-                                            pathExecutionDesktop = nodes.Attributes("Path").Value.ToString
-                                            pathExecutionDesktopBM = nodes.Attributes("BookMark").Value.ToString
+                                            pathExecutionDesktop = nodes.Attributes("Path").Value
+                                            pathExecutionDesktopBM = nodes.Attributes("BookMark").Value
                                         End If
 
                                     Case "path2"
                                         If Not nodes.Attributes("Path").Value = "*" Then
-                                            pathDocumentDesktop = nodes.Attributes("Path").Value.ToString
-                                            PathDocumentDesktopBM = nodes.Attributes("BookMark").Value.ToString
+                                            pathDocumentDesktop = nodes.Attributes("Path").Value
+                                            PathDocumentDesktopBM = nodes.Attributes("BookMark").Value
                                         End If
 
                                     Case "path3"
                                         If Not nodes.Attributes("Path").Value = "*" Then
-                                            pathOrgChart = nodes.Attributes("Path").Value.ToString
-                                            pathOrgChartBM = nodes.Attributes("BookMark").Value.ToString
+                                            pathOrgChart = nodes.Attributes("Path").Value
+                                            pathOrgChartBM = nodes.Attributes("BookMark").Value
                                         End If
 
                                     ' The Process entries read only UserGuidance, so no Path or
                                     ' BookMark attribute is needed on them.
                                     Case "Process1"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            Process1ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            Process1ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "Process2"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            Process2ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            Process2ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "Process3"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            Process3ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            Process3ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "Process4"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            Process4ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            Process4ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "Process5"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            Process5ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            Process5ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "Process6"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            Process6ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            Process6ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "Process7"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            Process7ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            Process7ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
 
@@ -363,203 +363,203 @@ Partial Module NewProject
                                     ' Ids simply leave the matching variable unchanged.
                                     Case "activity1"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity1ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity1ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity2"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity2ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity2ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity3"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity3ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity3ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity4"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity4ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity4ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity5"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity5ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity5ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity6"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity6ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity6ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity7"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity7ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity7ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity8"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity8ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity8ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity9"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity9ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity9ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity10"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity10ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity10ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity11"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity11ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity11ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity12"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity12ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity12ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity13"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity13ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity13ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity14"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity14ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity14ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity15"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity15ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity15ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity16"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity16ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity16ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity17"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity17ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity17ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity18"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity18ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity18ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity19"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity19ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity19ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity20"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity20ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity20ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity21"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity21ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity21ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity22"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity22ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity22ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity23"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity23ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity23ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity24"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity24ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity24ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity25"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity25ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity25ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity26"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity26ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity26ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity27"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity27ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity27ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity28"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity28ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity28ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity29"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity29ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity29ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity30"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity30ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity30ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
 
                                     Case "activity31"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity31ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity31ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity32"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity32ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity32ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity33"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity33ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity33ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity34"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity34ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity34ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity35"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity35ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity35ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity36"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity36ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity36ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity37"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity37ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity37ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity38"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity38ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity38ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity39"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity39ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity39ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
                                     Case "activity40"
                                         If Not nodes.Attributes("UserGuidance").Value = "*" Then
-                                            activity40ug = nodes.Attributes("UserGuidance").Value.ToString
+                                            activity40ug = nodes.Attributes("UserGuidance").Value
                                         End If
 
 

@@ -81,7 +81,7 @@ Partial Module NewProject
                         ' the two values passed to AttachDocuments and the ug value all carry that
                         ' suffix (dA1, dA1bm, dA1ug). Mixing suffixes would attach one document's
                         ' values to another document's topic.
-                        Case "dA1" & ""
+                        Case "dA1"
                             AttachDocuments(mTopic, ProjectLocation, strFolderID, dA1, dA1bm)
                             ' "*" means no guidance for this document: the topic gets no guidance
                             ' marker and keeps the UserURL the map already holds. Any other value
@@ -93,109 +93,109 @@ Partial Module NewProject
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", dA1ug)
                             End If
-                        Case "dA2" & ""
+                        Case "dA2"
                             AttachDocuments(mTopic, ProjectLocation, strFolderID, dA2, dA2bm)
                             If dA2ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", dA2ug)
                             End If
-                        Case "dA4" & ""
+                        Case "dA4"
                             AttachDocuments(mTopic, ProjectLocation, strFolderID, dA4, dA4bm)
                             If dA4ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", dA4ug)
                             End If
-                        Case "dA6" & ""
+                        Case "dA6"
                             AttachDocuments(mTopic, ProjectLocation, strFolderID, dA6, dA6bm)
                             If dA6ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", dA6ug)
                             End If
-                        Case "dA7" & ""
+                        Case "dA7"
                             AttachDocuments(mTopic, ProjectLocation, strFolderID, dA7, dA7bm)
                             If dA7ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", dA7ug)
                             End If
-                        Case "dA8" & ""
+                        Case "dA8"
                             AttachDocuments(mTopic, ProjectLocation, strFolderID, dA8, dA8bm)
                             If dA8ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", dA8ug)
                             End If
-                        Case "dA12" & ""
+                        Case "dA12"
                             AttachDocuments(mTopic, ProjectLocation, strFolderID, dA12, dA12bm)
                             If dA12ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", dA12ug)
                             End If
-                        Case "dA14" & ""
+                        Case "dA14"
                             AttachDocuments(mTopic, ProjectLocation, strFolderID, dA14, dA14bm)
                             If dA14ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", dA14ug)
                             End If
-                        Case "dA16" & ""
+                        Case "dA16"
                             AttachDocuments(mTopic, ProjectLocation, strFolderID, dA16, dA16bm)
                             If dA16ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", dA16ug)
                             End If
-                        Case "dA18" & ""
+                        Case "dA18"
                             AttachDocuments(mTopic, ProjectLocation, strFolderID, dA18, dA18bm)
                             If dA18ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", dA18ug)
                             End If
-                        Case "dA19" & ""
+                        Case "dA19"
                             AttachDocuments(mTopic, ProjectLocation, strFolderID, dA19, dA19bm)
                             If dA19ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", dA19ug)
                             End If
-                        Case "dA20" & ""
+                        Case "dA20"
                             AttachDocuments(mTopic, ProjectLocation, strFolderID, dA20, dA20bm)
                             If dA20ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", dA20ug)
                             End If
-                        Case "dA21" & ""
+                        Case "dA21"
                             AttachDocuments(mTopic, ProjectLocation, strFolderID, dA21, dA21bm)
                             If dA21ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", dA21ug)
                             End If
-                        Case "dA22" & ""
+                        Case "dA22"
                             AttachDocuments(mTopic, ProjectLocation, strFolderID, dA22, dA22bm)
                             If dA22ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", dA22ug)
                             End If
-                        Case "dA23" & ""
+                        Case "dA23"
                             AttachDocuments(mTopic, ProjectLocation, strFolderID, dA23, dA23bm)
                             If dA23ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", dA23ug)
                             End If
-                        Case "dA24" & ""
+                        Case "dA24"
                             AttachDocuments(mTopic, ProjectLocation, strFolderID, dA24, dA24bm)
                             If dA24ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", dA24ug)
                             End If
-                        Case "dA25" & ""
+                        Case "dA25"
                             AttachDocuments(mTopic, ProjectLocation, strFolderID, dA25, dA25bm)
                             If dA25ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", dA25ug)
                             End If
-                        Case "dAX1" & ""
+                        Case "dAX1"
                             AttachDocuments(mTopic, ProjectLocation, strFolderID, dAX1, dAX1bm)
                             If dAX1ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", dAX1ug)
                             End If
-                        Case "dAX2" & ""
+                        Case "dAX2"
                             AttachDocuments(mTopic, ProjectLocation, strFolderID, dAX2, dAX2bm)
                             If dAX2ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
@@ -204,9 +204,9 @@ Partial Module NewProject
                         ' LM1 and LM2 topics are routed to map attachment instead of
                         ' AttachDocuments. They differ only in the routine called, AttachMaps or
                         ' AttachMapsNav.
-                        Case "LM1" & ""
+                        Case "LM1"
                             AttachMaps(mTopic, strThisLinkedMap)
-                        Case "LM2" & ""
+                        Case "LM2"
                             AttachMapsNav(mTopic, strThisLinkedMap)
                         ' Any other DocId leaves the topic without attached documents or a
                         ' guidance marker from this select.
@@ -224,7 +224,7 @@ Partial Module NewProject
                         ' 19), activity 4 has 8 (20 to 27), activity 5 has 3 (28 to 30), activity
                         ' 6 has 5 (31 to 35) and activity 7 has 5 (36 to 40). For example, _a3t1
                         ' uses activity12ug because 6 + 5 = 11 tasks come before it.
-                        Case "_a1t1" & ""
+                        Case "_a1t1"
                             Connect.add_cs_ActivityURL(mTopic)
                             ' The "*" rule here is the same as for documents. Activity topics
                             ' always get the activity marker, but get the guidance marker and
@@ -233,235 +233,235 @@ Partial Module NewProject
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity1ug)
                             End If
-                        Case "_a1t2" & ""
+                        Case "_a1t2"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity2ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity2ug)
                             End If
-                        Case "_a1t3" & ""
+                        Case "_a1t3"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity3ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity3ug)
                             End If
-                        Case "_a1t4" & ""
+                        Case "_a1t4"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity4ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity4ug)
                             End If
-                        Case "_a1t5" & ""
+                        Case "_a1t5"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity5ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity5ug)
                             End If
-                        Case "_a1t6" & ""
+                        Case "_a1t6"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity6ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity6ug)
                             End If
-                        Case "_a2t1" & ""
+                        Case "_a2t1"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity7ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity7ug)
                             End If
-                        Case "_a2t2" & ""
+                        Case "_a2t2"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity8ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity8ug)
                             End If
-                        Case "_a2t3" & ""
+                        Case "_a2t3"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity9ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity9ug)
                             End If
-                        Case "_a2t4" & ""
+                        Case "_a2t4"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity10ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity10ug)
                             End If
-                        Case "_a2t5" & ""
+                        Case "_a2t5"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity11ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity11ug)
                             End If
-                        Case "_a3t1" & ""
+                        Case "_a3t1"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity12ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity12ug)
                             End If
-                        Case "_a3t2" & ""
+                        Case "_a3t2"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity13ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity13ug)
                             End If
-                        Case "_a3t3" & ""
+                        Case "_a3t3"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity14ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity14ug)
                             End If
-                        Case "_a3t4" & ""
+                        Case "_a3t4"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity15ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity15ug)
                             End If
-                        Case "_a3t5" & ""
+                        Case "_a3t5"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity16ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity16ug)
                             End If
-                        Case "_a3t6" & ""
+                        Case "_a3t6"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity17ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity17ug)
                             End If
-                        Case "_a3t7" & ""
+                        Case "_a3t7"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity18ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity18ug)
                             End If
-                        Case "_a3t8" & ""
+                        Case "_a3t8"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity19ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity19ug)
                             End If
-                        Case "_a4t1" & ""
+                        Case "_a4t1"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity20ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity20ug)
                             End If
-                        Case "_a4t2" & ""
+                        Case "_a4t2"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity21ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity21ug)
                             End If
-                        Case "_a4t3" & ""
+                        Case "_a4t3"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity22ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity22ug)
                             End If
-                        Case "_a4t4" & ""
+                        Case "_a4t4"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity23ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity23ug)
                             End If
-                        Case "_a4t5" & ""
+                        Case "_a4t5"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity24ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity24ug)
                             End If
-                        Case "_a4t6" & ""
+                        Case "_a4t6"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity25ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity25ug)
                             End If
-                        Case "_a4t7" & ""
+                        Case "_a4t7"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity26ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity26ug)
                             End If
-                        Case "_a4t8" & ""
+                        Case "_a4t8"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity27ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity27ug)
                             End If
-                        Case "_a5t1" & ""
+                        Case "_a5t1"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity28ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity28ug)
                             End If
-                        Case "_a5t2" & ""
+                        Case "_a5t2"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity29ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity29ug)
                             End If
-                        Case "_a5t3" & ""
+                        Case "_a5t3"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity30ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity30ug)
                             End If
-                        Case "_a6t1" & ""
+                        Case "_a6t1"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity31ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity31ug)
                             End If
-                        Case "_a6t2" & ""
+                        Case "_a6t2"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity32ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity32ug)
                             End If
-                        Case "_a6t3" & ""
+                        Case "_a6t3"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity33ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity33ug)
                             End If
-                        Case "_a6t4" & ""
+                        Case "_a6t4"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity34ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity34ug)
                             End If
-                        Case "_a6t5" & ""
+                        Case "_a6t5"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity35ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity35ug)
                             End If
-                        Case "_a7t1" & ""
+                        Case "_a7t1"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity36ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity36ug)
                             End If
-                        Case "_a7t2" & ""
+                        Case "_a7t2"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity37ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity37ug)
                             End If
-                        Case "_a7t3" & ""
+                        Case "_a7t3"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity38ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity38ug)
                             End If
-                        Case "_a7t4" & ""
+                        Case "_a7t4"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity39ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
                                 mTopic.Attributes("http://www.olympic-limited.co.uk").SetAttributeValue("UserURL", activity39ug)
                             End If
-                        Case "_a7t5" & ""
+                        Case "_a7t5"
                             Connect.add_cs_ActivityURL(mTopic)
                             If activity40ug <> "*" Then
                                 Connect.add_cs_UserGuidance(mTopic)
@@ -474,258 +474,258 @@ Partial Module NewProject
                         ' adds the marker. FolderURL always ends with a backslash: ProjectLocation
                         ' "D:\Projekte\P1" and FolderId "Plan" give
                         ' "D:\Projekte\P1\Projektdokumente\Plan\".
-                        Case "_a1t6-4" & ""
+                        Case "_a1t6-4"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a2t1-3" & ""
+                        Case "_a2t1-3"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a2t1-5" & ""
+                        Case "_a2t1-5"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a2t3-6" & ""
+                        Case "_a2t3-6"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a2t3-14" & ""
+                        Case "_a2t3-14"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t1-1" & ""
+                        Case "_a4t1-1"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t2-1" & ""
+                        Case "_a4t2-1"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t2-7" & ""
+                        Case "_a4t2-7"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t3-2" & ""
+                        Case "_a4t3-2"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t3-5" & ""
+                        Case "_a4t3-5"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t4-1" & ""
+                        Case "_a4t4-1"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t4-21" & ""
+                        Case "_a4t4-21"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t5-7" & ""
+                        Case "_a4t5-7"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t6-3" & ""
+                        Case "_a4t6-3"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t7-5" & ""
+                        Case "_a4t7-5"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t8-5" & ""
+                        Case "_a4t8-5"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t8-12" & ""
+                        Case "_a4t8-12"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a6t1-7" & ""
+                        Case "_a6t1-7"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a6t2-1" & ""
+                        Case "_a6t2-1"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a6t2-2" & ""
+                        Case "_a6t2-2"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a6t2-4" & ""
+                        Case "_a6t2-4"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a6t4-8" & ""
+                        Case "_a6t4-8"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a6t5-2" & ""
+                        Case "_a6t5-2"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a2t3-3" & ""
+                        Case "_a2t3-3"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a2t3-4" & ""
+                        Case "_a2t3-4"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a2t3-7" & ""
+                        Case "_a2t3-7"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a2t3-11" & ""
+                        Case "_a2t3-11"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a2t4-4" & ""
+                        Case "_a2t4-4"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a2t4-5" & ""
+                        Case "_a2t4-5"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a2t4-6" & ""
+                        Case "_a2t4-6"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a2t5-5" & ""
+                        Case "_a2t5-5"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a2t5-8" & ""
+                        Case "_a2t5-8"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t2-3" & ""
+                        Case "_a4t2-3"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t4-4" & ""
+                        Case "_a4t4-4"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t5-1" & ""
+                        Case "_a4t5-1"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t5-9" & ""
+                        Case "_a4t5-9"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t7-6" & ""
+                        Case "_a4t7-6"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t7-13" & ""
+                        Case "_a4t7-13"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t8-4" & ""
+                        Case "_a4t8-4"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t8-11" & ""
+                        Case "_a4t8-11"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t2-2" & ""
+                        Case "_a4t2-2"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t1-3" & ""
+                        Case "_a4t1-3"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t2-11" & ""
+                        Case "_a4t2-11"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a5t1-2" & ""
+                        Case "_a5t1-2"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a5t1-6" & ""
+                        Case "_a5t1-6"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a5t2-1" & ""
+                        Case "_a5t2-1"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a5t3-1" & ""
+                        Case "_a5t3-1"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a5t3-4" & ""
+                        Case "_a5t3-4"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t1-2" & ""
+                        Case "_a4t1-2"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t1-14" & ""
+                        Case "_a4t1-14"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t2-8" & ""
+                        Case "_a4t2-8"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t3-4" & ""
+                        Case "_a4t3-4"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t3-6" & ""
+                        Case "_a4t3-6"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t8-6" & ""
+                        Case "_a4t8-6"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t8-13" & ""
+                        Case "_a4t8-13"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a5t3-3" & ""
+                        Case "_a5t3-3"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a6t1-8" & ""
+                        Case "_a6t1-8"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a6t1-9" & ""
+                        Case "_a6t1-9"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a5t5-5" & ""
+                        Case "_a5t5-5"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a2t3-12" & ""
+                        Case "_a2t3-12"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a2t5-9" & ""
+                        Case "_a2t5-9"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a3t6-17" & ""
+                        Case "_a3t6-17"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t3-1" & ""
+                        Case "_a4t3-1"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a4t4-23" & ""
+                        Case "_a4t4-23"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a5t2-6" & ""
+                        Case "_a5t2-6"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a5t3-6" & ""
+                        Case "_a5t3-6"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a6t4-11" & ""
+                        Case "_a6t4-11"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a6t4-12" & ""
+                        Case "_a6t4-12"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a6t5-3" & ""
+                        Case "_a6t5-3"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a6t5-11" & ""
+                        Case "_a6t5-11"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
-                        Case "_a7t3-7" & ""
+                        Case "_a7t3-7"
                             mTopic.Attributes("http://www.brimevia.co.uk").SetAttributeValue("FolderURL", ProjectLocation + "\" + "Projektdokumente" + "\" + strFolderID + "\")
                             Connect.add_cs_FolderURL(mTopic)
                         ' New-document topics only get a marker. Unlike the folder cases, no
                         ' attribute is written and strFolderID is not used.
-                        Case "_a2t4-11" & ""
+                        Case "_a2t4-11"
                             Connect.add_cs_NewDoc(mTopic)
-                        Case "_a3t5-12" & ""
+                        Case "_a3t5-12"
                             Connect.add_cs_NewDoc(mTopic)
-                        Case "_a4t1-13" & ""
+                        Case "_a4t1-13"
                             Connect.add_cs_NewDoc(mTopic)
-                        Case "_a4t5-12" & ""
+                        Case "_a4t5-12"
                             Connect.add_cs_NewDoc(mTopic)
-                        Case "_a4t6-1" & ""
+                        Case "_a4t6-1"
                             Connect.add_cs_NewDoc(mTopic)
-                        Case "_a4t6-2" & ""
+                        Case "_a4t6-2"
                             Connect.add_cs_NewDoc(mTopic)
-                        Case "_a4t6-10" & ""
+                        Case "_a4t6-10"
                             Connect.add_cs_NewDoc(mTopic)
-                        Case "_a4t7-9" & ""
+                        Case "_a4t7-9"
                             Connect.add_cs_NewDoc(mTopic)
-                        Case "_a5t1-4" & ""
+                        Case "_a5t1-4"
                             Connect.add_cs_NewDoc(mTopic)
-                        Case "_a5t1-7" & ""
+                        Case "_a5t1-7"
                             Connect.add_cs_NewDoc(mTopic)
-                        Case "_a5t2-4" & ""
+                        Case "_a5t2-4"
                             Connect.add_cs_NewDoc(mTopic)
-                        Case "_a5t2-8" & ""
+                        Case "_a5t2-8"
                             Connect.add_cs_NewDoc(mTopic)
-                        Case "_a5t2-10" & ""
+                        Case "_a5t2-10"
                             Connect.add_cs_NewDoc(mTopic)
-                        Case "_a5t2-11" & ""
+                        Case "_a5t2-11"
                             Connect.add_cs_NewDoc(mTopic)
-                        Case "_a6t5-9" & ""
+                        Case "_a6t5-9"
                             Connect.add_cs_NewDoc(mTopic)
-                        Case "_a7t2-8" & ""
+                        Case "_a7t2-8"
                             Connect.add_cs_NewDoc(mTopic)
-                        Case "_a7t4-9" & ""
+                        Case "_a7t4-9"
                             Connect.add_cs_NewDoc(mTopic)
-                        Case "_a4t4-17" & ""
+                        Case "_a4t4-17"
                             Connect.add_cs_NewDoc(mTopic)
-                        Case "_a6t5-10" & ""
+                        Case "_a6t5-10"
                             Connect.add_cs_NewDoc(mTopic)
 
                         ' Ids not listed above get no marker from this block. That includes plain

@@ -135,12 +135,12 @@ Public Class frmCreateDocument
             Dim ss As New IO.FileInfo(savePath)
             ' An existing template with the same file name is never replaced; the user only gets a
             ' notice.
-            If IO.File.Exists(tPath & ss.Name.ToString) Then
+            If IO.File.Exists(tPath & ss.Name) Then
                 MsgBox("Eine Vorlage mit diesem Dateinamen existiert bereits.", MsgBoxStyle.Information, "OPTi-P2 Mitteilung")
             Else
                 ' The copy keeps the picked file's name, so C:\x\Plan.docx becomes tPath &
                 ' "Plan.docx".
-                IO.File.Copy(savePath, tPath & ss.Name.ToString)
+                IO.File.Copy(savePath, tPath & ss.Name)
                 MsgBox("Ihre Vorlage wurde hinzugefügt.", MsgBoxStyle.Information, "OPTi-P2 Mitteilung")
             End If
         Catch ex As Exception
@@ -163,11 +163,11 @@ Public Class frmCreateDocument
             End If
 
             Dim ss As New IO.FileInfo(savePath)
-            If IO.File.Exists(uPath & ss.Name.ToString) Then
+            If IO.File.Exists(uPath & ss.Name) Then
                 MsgBox("Eine Vorlage mit diesem Dateinamen existiert bereits.", MsgBoxStyle.Information, "OPTi-P2 Mitteilung")
             Else
                 ' Same rule as Button1, but the file goes into uPath.
-                IO.File.Copy(savePath, uPath & ss.Name.ToString)
+                IO.File.Copy(savePath, uPath & ss.Name)
                 MsgBox("Ihre Vorlage wurde hinzugefügt.", MsgBoxStyle.Information, "OPTi-P2 Mitteilung")
             End If
         Catch ex As Exception
@@ -249,7 +249,7 @@ Public Class frmCreateDocument
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Try
             If RadioButton1.Checked Then
-                Dim s As String = TextBox2.Text.ToString
+                Dim s As String = TextBox2.Text
                 Dim dl As New IO.FileInfo(tPath & ListBox1.SelectedItem.ToString)
                 Dim GetName As String = tPath & ListBox1.SelectedItem.ToString
                 Dim GetExt As String = dl.Extension
@@ -259,14 +259,14 @@ Public Class frmCreateDocument
                     ' ". Prefix "P01", template "Protokoll.docx" and identifier "Sitzung 3" give
                     ' "P01 - Protokoll - Sitzung 3.docx". If the target already exists, File.Copy
                     ' throws and the error handler reports it.
-                    IO.File.Copy(GetName, TextBox1.Text.ToString & "\" & My.Settings.ProjectPrefixName & " - " & nos & " - " & s & GetExt)
+                    IO.File.Copy(GetName, TextBox1.Text & "\" & My.Settings.ProjectPrefixName & " - " & nos & " - " & s & GetExt)
                     MsgBox("Projektdokument ist erfolgreich angelegt.", MsgBoxStyle.Information, "OPTi-P2 Mitteilung")
                 Else
                     MsgBox("Auf die ausgewählte Vorlage kann nicht zugegriffen werden." & vbNewLine & "Bitte überprüfen Sie die Installation des Vorlagenverzeichnisses.", MsgBoxStyle.Information, "OPTi-P2 Mitteilung")
                     Exit Sub
                 End If
             Else
-                Dim s As String = TextBox2.Text.ToString
+                Dim s As String = TextBox2.Text
                 Dim dl As New IO.FileInfo(tPath & ListBox1.SelectedItem.ToString)
                 Dim GetName As String = tPath & ListBox1.SelectedItem.ToString
                 Dim GetExt As String = dl.Extension
@@ -288,7 +288,7 @@ Public Class frmCreateDocument
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
         Try
             If RadioButton3.Checked Then
-                Dim s As String = TextBox3.Text.ToString
+                Dim s As String = TextBox3.Text
                 Dim dl As New IO.FileInfo(tPath & ListBox2.SelectedItem.ToString)
                 Dim GetName As String = uPath & ListBox2.SelectedItem.ToString
                 Dim GetExt As String = dl.Extension
@@ -296,14 +296,14 @@ Public Class frmCreateDocument
                 If IO.File.Exists(GetName) Then
                     ' Same naming rule as Button3: prefix, template base name and identifier,
                     ' joined by " - ", then the extension.
-                    IO.File.Copy(GetName, TextBox4.Text.ToString & "\" & My.Settings.ProjectPrefixName & " - " & nos & " - " & s & GetExt)
+                    IO.File.Copy(GetName, TextBox4.Text & "\" & My.Settings.ProjectPrefixName & " - " & nos & " - " & s & GetExt)
                     MsgBox("Project document created successfully.", MsgBoxStyle.Information, "OPTi-P2 Mitteilung")
                 Else
                     MsgBox("The selected template can not be accessed." & vbNewLine & "Please check the installation of the templates folder.", MsgBoxStyle.Information, "OPTi-P2 Mitteilung")
                     Exit Sub
                 End If
             Else
-                Dim s As String = TextBox3.Text.ToString
+                Dim s As String = TextBox3.Text
                 Dim dl As New IO.FileInfo(tPath & ListBox2.SelectedItem.ToString)
                 Dim GetName As String = uPath & ListBox2.SelectedItem.ToString
                 Dim GetExt As String = dl.Extension

@@ -19,7 +19,7 @@ Public Class frmMyProjectReports
             ' again.
             Me.Dispose()
         Catch ex As Exception
-            HandleError("Error: " & ex.Message & ". Stack: " & ex.StackTrace & "")
+            HandleError("Error: " & ex.Message & ". Stack: " & ex.StackTrace)
         End Try
 
     End Sub
@@ -45,7 +45,7 @@ Public Class frmMyProjectReports
             CodeAccessPermission.RevertAll()
 
         Catch ex As Exception
-            HandleError("Error: " & ex.Message & ". Stack: " & ex.StackTrace & "")
+            HandleError("Error: " & ex.Message & ". Stack: " & ex.StackTrace)
 
         End Try
     End Sub
@@ -65,7 +65,7 @@ Public Class frmMyProjectReports
                 End If
             Next
         Catch ex As Exception
-            HandleError("Error: " & ex.Message & ". Stack: " & ex.StackTrace & "")
+            HandleError("Error: " & ex.Message & ". Stack: " & ex.StackTrace)
         End Try
     End Sub
 
@@ -124,27 +124,27 @@ Public Class frmMyProjectReports
                 ' the scan.
                 If xmlNode.Attributes.Item("ProjectPrefixName").Value = Project Then
                     'Lese Daten aus node
-                    strPrjPrefixName = xmlNode.Attributes.Item("ProjectPrefixName").Value.ToString
-                    strPrjManager = xmlNode.Attributes.Item("ProjectManager").Value.ToString
-                    strPrjLocation = xmlNode.Attributes.Item("ProjectSaveLocation").Value.ToString
-                    strPlannedStartDate = xmlNode.Attributes.Item("PlannedStartDate").Value.ToString
-                    strPlannedEndDate = xmlNode.Attributes.Item("PlannedEndDate").Value.ToString
-                    strPrjType = xmlNode.Attributes.Item("ProjectType").Value.ToString
-                    strPrjDescription = xmlNode.Attributes.Item("ProjectDescription").Value.ToString
-                    strPrjStatus = xmlNode.Attributes.Item("ProjectStatus").Value.ToString
-                    strPrjComments = xmlNode.Attributes.Item("ProjectComments").Value.ToString
-                    strOA = xmlNode.Attributes.Item("ProgressOA").Value.ToString
-                    strSP = xmlNode.Attributes.Item("ProgressSP").Value.ToString
-                    strDP = xmlNode.Attributes.Item("ProgressDP").Value.ToString
-                    strIP = xmlNode.Attributes.Item("ProgressIP").Value.ToString
-                    strCP = xmlNode.Attributes.Item("ProgressCP").Value.ToString
-                    strPathDailyLog = xmlNode.Attributes.Item("PathDailyLog").Value.ToString
-                    strPathExecDesktop = xmlNode.Attributes.Item("PathExecutionDesktop").Value.ToString
-                    strPathOrgChart = xmlNode.Attributes.Item("PathOrgChart").Value.ToString
-                    strPathRiskReg = xmlNode.Attributes.Item("PathRiskRegister").Value.ToString
-                    strPathQualityReg = xmlNode.Attributes.Item("PathQualityRegister").Value.ToString
-                    strPathLessonsLog = xmlNode.Attributes.Item("PathLessonsLog").Value.ToString
-                    strPathDocumentDesktop = xmlNode.Attributes.Item("PathDocumentDesktop").Value.ToString
+                    strPrjPrefixName = xmlNode.Attributes.Item("ProjectPrefixName").Value
+                    strPrjManager = xmlNode.Attributes.Item("ProjectManager").Value
+                    strPrjLocation = xmlNode.Attributes.Item("ProjectSaveLocation").Value
+                    strPlannedStartDate = xmlNode.Attributes.Item("PlannedStartDate").Value
+                    strPlannedEndDate = xmlNode.Attributes.Item("PlannedEndDate").Value
+                    strPrjType = xmlNode.Attributes.Item("ProjectType").Value
+                    strPrjDescription = xmlNode.Attributes.Item("ProjectDescription").Value
+                    strPrjStatus = xmlNode.Attributes.Item("ProjectStatus").Value
+                    strPrjComments = xmlNode.Attributes.Item("ProjectComments").Value
+                    strOA = xmlNode.Attributes.Item("ProgressOA").Value
+                    strSP = xmlNode.Attributes.Item("ProgressSP").Value
+                    strDP = xmlNode.Attributes.Item("ProgressDP").Value
+                    strIP = xmlNode.Attributes.Item("ProgressIP").Value
+                    strCP = xmlNode.Attributes.Item("ProgressCP").Value
+                    strPathDailyLog = xmlNode.Attributes.Item("PathDailyLog").Value
+                    strPathExecDesktop = xmlNode.Attributes.Item("PathExecutionDesktop").Value
+                    strPathOrgChart = xmlNode.Attributes.Item("PathOrgChart").Value
+                    strPathRiskReg = xmlNode.Attributes.Item("PathRiskRegister").Value
+                    strPathQualityReg = xmlNode.Attributes.Item("PathQualityRegister").Value
+                    strPathLessonsLog = xmlNode.Attributes.Item("PathLessonsLog").Value
+                    strPathDocumentDesktop = xmlNode.Attributes.Item("PathDocumentDesktop").Value
 
 
                     'calculate # of days in project
@@ -197,15 +197,15 @@ Public Class frmMyProjectReports
                     ' Caps the elapsed count at the project length. For example, 25 elapsed
                     ' against 20 planned shows 20.
                     If myElapsedDays >= myProjectDays Then
-                        myChildTopic = myLeadTopic.AddSubTopic("Verstrichene Tage: " & CType(myProjectDays, String))
+                        myChildTopic = myLeadTopic.AddSubTopic("Verstrichene Tage: " & myProjectDays)
                     Else
-                        myChildTopic = myLeadTopic.AddSubTopic("Verstrichene Tage: " & CType(myElapsedDays, String))
+                        myChildTopic = myLeadTopic.AddSubTopic("Verstrichene Tage: " & myElapsedDays)
                     End If
                     myChildTopic.Shape.SetTypes(MmStandardTopicShape.mmStandardTopicShapeNone, MmFloatingTopicShape.mmFloatingTopicShapeNone, MmCalloutTopicShape.mmCalloutTopicShapeNone)
                     ' A negative count is shown as 0.
                     If myRemainingDays >= 0 Then
-                        myChildTopic = myLeadTopic.AddSubTopic("Verbleibend Tage: " & CType(myRemainingDays, String))
-                    Else : myChildTopic = myLeadTopic.AddSubTopic("Verbleibend Tage: " & CType(0, String))
+                        myChildTopic = myLeadTopic.AddSubTopic("Verbleibend Tage: " & myRemainingDays)
+                    Else : myChildTopic = myLeadTopic.AddSubTopic("Verbleibend Tage: 0")
                     End If
                     myChildTopic.Shape.SetTypes(MmStandardTopicShape.mmStandardTopicShapeNone, MmFloatingTopicShape.mmFloatingTopicShapeNone, MmCalloutTopicShape.mmCalloutTopicShapeNone)
 
@@ -296,7 +296,7 @@ Public Class frmMyProjectReports
                 End If
             Next
         Catch ex As Exception
-            HandleError("Error: " & ex.Message & ". Stack: " & ex.StackTrace & "")
+            HandleError("Error: " & ex.Message & ". Stack: " & ex.StackTrace)
         End Try
     End Sub
 

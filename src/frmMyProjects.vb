@@ -31,29 +31,29 @@ Public Class frmMyProjects
                 ' exception before Save, and the Catch only reports it.
                 For Each ChildNode In ParentNode.ChildNodes
                     If ChildNode.Attributes.Item("ProjectPrefixName").Value = strProjectName Then
-                        My.Settings.ProjectPrefixName = ChildNode.Attributes.Item("ProjectPrefixName").Value.ToString
-                        My.Settings.ProjectSaveLocation = ChildNode.Attributes.Item("ProjectSaveLocation").Value.ToString
-                        My.Settings.ProjectManager = ChildNode.Attributes.Item("ProjectManager").Value.ToString
-                        My.Settings.ProjectDescription = ChildNode.Attributes.Item("ProjectDescription").Value.ToString
-                        My.Settings.ProjectComments = ChildNode.Attributes.Item("ProjectComments").Value.ToString
-                        My.Settings.PlannedEndDate = ChildNode.Attributes.Item("PlannedEndDate").Value.ToString
-                        My.Settings.PlannedStartDate = ChildNode.Attributes.Item("PlannedStartDate").Value.ToString
-                        My.Settings.ProjectSchema = ChildNode.Attributes.Item("Schema").Value.ToString
-                        My.Settings.ProjectType = ChildNode.Attributes.Item("ProjectType").Value.ToString
-                        My.Settings.ProjectStatus = ChildNode.Attributes.Item("ProjectStatus").Value.ToString
-                        My.Settings.ProgressOA = ChildNode.Attributes.Item("ProgressOA").Value.ToString
-                        My.Settings.ProgressSP = ChildNode.Attributes.Item("ProgressSP").Value.ToString
-                        My.Settings.ProgressIP = ChildNode.Attributes.Item("ProgressIP").Value.ToString
-                        My.Settings.ProgressDP = ChildNode.Attributes.Item("ProgressDP").Value.ToString
-                        My.Settings.ProgressCP = ChildNode.Attributes.Item("ProgressCP").Value.ToString
-                        My.Settings.PathExecutionDesktop = ChildNode.Attributes.Item("PathExecutionDesktop").Value.ToString
-                        My.Settings.PathDocumentDesktop = ChildNode.Attributes.Item("PathDocumentDesktop").Value.ToString
-                        My.Settings.PathOrgChart = ChildNode.Attributes.Item("PathOrgChart").Value.ToString
-                        My.Settings.PathIssueRegister = ChildNode.Attributes.Item("PathIssueRegister").Value.ToString
-                        My.Settings.PathQualityRegister = ChildNode.Attributes.Item("PathQualityRegister").Value.ToString
-                        My.Settings.PathRiskRegister = ChildNode.Attributes.Item("PathRiskRegister").Value.ToString
-                        My.Settings.PathDailyLog = ChildNode.Attributes.Item("PathDailyLog").Value.ToString
-                        My.Settings.PathLessonsLog = ChildNode.Attributes.Item("PathLessonsLog").Value.ToString
+                        My.Settings.ProjectPrefixName = ChildNode.Attributes.Item("ProjectPrefixName").Value
+                        My.Settings.ProjectSaveLocation = ChildNode.Attributes.Item("ProjectSaveLocation").Value
+                        My.Settings.ProjectManager = ChildNode.Attributes.Item("ProjectManager").Value
+                        My.Settings.ProjectDescription = ChildNode.Attributes.Item("ProjectDescription").Value
+                        My.Settings.ProjectComments = ChildNode.Attributes.Item("ProjectComments").Value
+                        My.Settings.PlannedEndDate = ChildNode.Attributes.Item("PlannedEndDate").Value
+                        My.Settings.PlannedStartDate = ChildNode.Attributes.Item("PlannedStartDate").Value
+                        My.Settings.ProjectSchema = ChildNode.Attributes.Item("Schema").Value
+                        My.Settings.ProjectType = ChildNode.Attributes.Item("ProjectType").Value
+                        My.Settings.ProjectStatus = ChildNode.Attributes.Item("ProjectStatus").Value
+                        My.Settings.ProgressOA = ChildNode.Attributes.Item("ProgressOA").Value
+                        My.Settings.ProgressSP = ChildNode.Attributes.Item("ProgressSP").Value
+                        My.Settings.ProgressIP = ChildNode.Attributes.Item("ProgressIP").Value
+                        My.Settings.ProgressDP = ChildNode.Attributes.Item("ProgressDP").Value
+                        My.Settings.ProgressCP = ChildNode.Attributes.Item("ProgressCP").Value
+                        My.Settings.PathExecutionDesktop = ChildNode.Attributes.Item("PathExecutionDesktop").Value
+                        My.Settings.PathDocumentDesktop = ChildNode.Attributes.Item("PathDocumentDesktop").Value
+                        My.Settings.PathOrgChart = ChildNode.Attributes.Item("PathOrgChart").Value
+                        My.Settings.PathIssueRegister = ChildNode.Attributes.Item("PathIssueRegister").Value
+                        My.Settings.PathQualityRegister = ChildNode.Attributes.Item("PathQualityRegister").Value
+                        My.Settings.PathRiskRegister = ChildNode.Attributes.Item("PathRiskRegister").Value
+                        My.Settings.PathDailyLog = ChildNode.Attributes.Item("PathDailyLog").Value
+                        My.Settings.PathLessonsLog = ChildNode.Attributes.Item("PathLessonsLog").Value
                         My.Settings.Save()
                     End If
                 Next
@@ -84,7 +84,7 @@ Public Class frmMyProjects
             For Each ChildNode In ParentNode.ChildNodes
                 ' Group nodes match no entry, so the description box keeps its previous text.
                 If ChildNode.Attributes.Item("ProjectPrefixName").Value = TreeView1.SelectedNode.Text Then
-                    TextBox1.Text = ChildNode.Attributes.Item("ProjectDescription").Value.ToString
+                    TextBox1.Text = ChildNode.Attributes.Item("ProjectDescription").Value
                 End If
             Next
 
@@ -203,8 +203,8 @@ Public Class frmMyProjects
                 Dim strMindMap As String
 
                 If ChildNode.Attributes.Item("ProjectPrefixName").Value <> "" Then
-                    Dim strProjectName As String = ChildNode.Attributes.Item("ProjectPrefixName").Value.ToString
-                    Dim strPath As String = ChildNode.Attributes.Item("ProjectSaveLocation").Value.ToString
+                    Dim strProjectName As String = ChildNode.Attributes.Item("ProjectPrefixName").Value
+                    Dim strPath As String = ChildNode.Attributes.Item("ProjectSaveLocation").Value
                     strMindMap = strPath & "\" & strProjectName & "\" & strProjectName & " - Cockpit des Projekts.mmap"
 
                     If ChildNode.Attributes.Item("ProjectType").Value.Contains("Lokal") Then

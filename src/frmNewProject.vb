@@ -41,7 +41,7 @@ Public Class frmNewProject
         For Each TemplateMe As XmlNode In File.ChildNodes
             ' Every child of MySchemas must carry a Name attribute, or this line throws and the
             ' form is not created.
-            cboProjectSchema.Items.Add(TemplateMe.Attributes.Item("Name").Value.ToString)
+            cboProjectSchema.Items.Add(TemplateMe.Attributes.Item("Name").Value)
         Next
     End Sub
 

@@ -32,7 +32,7 @@ Partial Public Class frmSchema
                 ' Every schema element needs a Name attribute, or this line throws and the save is
                 ' abandoned. The loop does not stop at the first match. If two schemas share the
                 ' same name, both receive the same values.
-                If SchemaName = childNode.Attributes("Name").Value.ToString Then
+                If SchemaName = childNode.Attributes("Name").Value Then
                     ' A child whose Id matches none of the cases is left as it is. There is no
                     ' Case Else, so an unknown Id neither fails nor gets written.
                     For Each subchildNode As XmlNode In childNode.ChildNodes
@@ -41,7 +41,7 @@ Partial Public Class frmSchema
                         ' because its Attributes is Nothing. The Catch then reports the error and
                         ' the file is not saved, even though earlier children were already changed
                         ' in memory.
-                        Select Case subchildNode.Attributes("Id").Value.ToString
+                        Select Case subchildNode.Attributes("Id").Value
                             ' Setting Value only changes an attribute that already exists; it
                             ' never creates one. Each dA node must therefore carry Name, Path,
                             ' OGCGuidance and UserGuidance. Otherwise Attributes(...) returns

@@ -15,7 +15,7 @@ Partial Public Class frmSchema
 
          For Each xn In xnRoot.ChildNodes
             ' A child without a Name attribute throws and stops the loop.
-            cboSelectSchema.Items.Add(xn.Attributes("Name").Value.ToString)
+            cboSelectSchema.Items.Add(xn.Attributes("Name").Value)
          Next
 
       Catch ex As Exception

@@ -56,11 +56,11 @@ Partial Public Class frmSchema
                 ' Name is read without a check, so a schema element lacking it throws rather than
                 ' being skipped. The compare is against the combo text, so the combo items must be
                 ' spelled exactly as the Name attributes in the file.
-                If node.Attributes("Name").Value.ToString = Connect.ProjectSchema Then
-                    SchemaName = node.Attributes("Name").Value.ToString
+                If node.Attributes("Name").Value = Connect.ProjectSchema Then
+                    SchemaName = node.Attributes("Name").Value
                     ' Description is required on the matching schema. Its absence throws before
                     ' any entry of that schema is read.
-                    SchemaDescription = node.Attributes("Description").Value.ToString
+                    SchemaDescription = node.Attributes("Description").Value
                     ' Entries are handled in file order. An entry that throws part-way through,
                     ' for a missing attribute, ends the whole load. Entries added before it stay
                     ' in the tree, and the buttons below are not enabled.
@@ -80,186 +80,186 @@ Partial Public Class frmSchema
                         ' Process8 or activity41) falls through with no Case Else. Its tree node
                         ' is built but never added, and no field is set, so it drops out of the
                         ' screen without any message.
-                        Select Case SubNode.Attributes("Id").Value.ToString
+                        Select Case SubNode.Attributes("Id").Value
 
                             ' Document entries require all five attributes: Name, Path, BookMark,
                             ' OGCGuidance and UserGuidance. They go under the document branch,
                             ' Nodes(1), with image 2 and selected image 1. Those numbers are
                             ' positions in the tree's image list and must change with it.
                             Case "dA1"
-                                dA1_Name = SubNode.Attributes("Name").Value.ToString
-                                dA1_Path = SubNode.Attributes("Path").Value.ToString
-                                dA1_BookMark = SubNode.Attributes("BookMark").Value.ToString
-                                dA1_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                dA1_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                dA1_Name = SubNode.Attributes("Name").Value
+                                dA1_Path = SubNode.Attributes("Path").Value
+                                dA1_BookMark = SubNode.Attributes("BookMark").Value
+                                dA1_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                dA1_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 2
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(1).Nodes.Add(newNode)
                             Case "dA2"
-                                dA2_Name = SubNode.Attributes("Name").Value.ToString
-                                dA2_Path = SubNode.Attributes("Path").Value.ToString
-                                dA2_BookMark = SubNode.Attributes("BookMark").Value.ToString
-                                dA2_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                dA2_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                dA2_Name = SubNode.Attributes("Name").Value
+                                dA2_Path = SubNode.Attributes("Path").Value
+                                dA2_BookMark = SubNode.Attributes("BookMark").Value
+                                dA2_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                dA2_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 2
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(1).Nodes.Add(newNode)
                             Case "dA4"
-                                dA4_Name = SubNode.Attributes("Name").Value.ToString
-                                dA4_Path = SubNode.Attributes("Path").Value.ToString
-                                dA4_BookMark = SubNode.Attributes("BookMark").Value.ToString
-                                dA4_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                dA4_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                dA4_Name = SubNode.Attributes("Name").Value
+                                dA4_Path = SubNode.Attributes("Path").Value
+                                dA4_BookMark = SubNode.Attributes("BookMark").Value
+                                dA4_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                dA4_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 2
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(1).Nodes.Add(newNode)
                             Case "dA6"
-                                dA6_Name = SubNode.Attributes("Name").Value.ToString
-                                dA6_Path = SubNode.Attributes("Path").Value.ToString
-                                dA6_BookMark = SubNode.Attributes("BookMark").Value.ToString
-                                dA6_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                dA6_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                dA6_Name = SubNode.Attributes("Name").Value
+                                dA6_Path = SubNode.Attributes("Path").Value
+                                dA6_BookMark = SubNode.Attributes("BookMark").Value
+                                dA6_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                dA6_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 2
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(1).Nodes.Add(newNode)
                             Case "dA7"
-                                dA7_Name = SubNode.Attributes("Name").Value.ToString
-                                dA7_Path = SubNode.Attributes("Path").Value.ToString
-                                dA7_BookMark = SubNode.Attributes("BookMark").Value.ToString
-                                dA7_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                dA7_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                dA7_Name = SubNode.Attributes("Name").Value
+                                dA7_Path = SubNode.Attributes("Path").Value
+                                dA7_BookMark = SubNode.Attributes("BookMark").Value
+                                dA7_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                dA7_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 2
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(1).Nodes.Add(newNode)
                             Case "dA8"
-                                dA8_Name = SubNode.Attributes("Name").Value.ToString
-                                dA8_Path = SubNode.Attributes("Path").Value.ToString
-                                dA8_BookMark = SubNode.Attributes("BookMark").Value.ToString
-                                dA8_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                dA8_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                dA8_Name = SubNode.Attributes("Name").Value
+                                dA8_Path = SubNode.Attributes("Path").Value
+                                dA8_BookMark = SubNode.Attributes("BookMark").Value
+                                dA8_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                dA8_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 2
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(1).Nodes.Add(newNode)
                             Case "dA12"
-                                dA12_Name = SubNode.Attributes("Name").Value.ToString
-                                dA12_Path = SubNode.Attributes("Path").Value.ToString
-                                dA12_BookMark = SubNode.Attributes("BookMark").Value.ToString
-                                dA12_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                dA12_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                dA12_Name = SubNode.Attributes("Name").Value
+                                dA12_Path = SubNode.Attributes("Path").Value
+                                dA12_BookMark = SubNode.Attributes("BookMark").Value
+                                dA12_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                dA12_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 2
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(1).Nodes.Add(newNode)
                             Case "dA14"
-                                dA14_Name = SubNode.Attributes("Name").Value.ToString
-                                dA14_Path = SubNode.Attributes("Path").Value.ToString
-                                dA14_BookMark = SubNode.Attributes("BookMark").Value.ToString
-                                dA14_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                dA14_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                dA14_Name = SubNode.Attributes("Name").Value
+                                dA14_Path = SubNode.Attributes("Path").Value
+                                dA14_BookMark = SubNode.Attributes("BookMark").Value
+                                dA14_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                dA14_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 2
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(1).Nodes.Add(newNode)
                             Case "dA16"
-                                dA16_Name = SubNode.Attributes("Name").Value.ToString
-                                dA16_Path = SubNode.Attributes("Path").Value.ToString
-                                dA16_BookMark = SubNode.Attributes("BookMark").Value.ToString
-                                dA16_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                dA16_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                dA16_Name = SubNode.Attributes("Name").Value
+                                dA16_Path = SubNode.Attributes("Path").Value
+                                dA16_BookMark = SubNode.Attributes("BookMark").Value
+                                dA16_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                dA16_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 2
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(1).Nodes.Add(newNode)
 
                             Case "dA18"
-                                dA18_Name = SubNode.Attributes("Name").Value.ToString
-                                dA18_Path = SubNode.Attributes("Path").Value.ToString
-                                dA18_BookMark = SubNode.Attributes("BookMark").Value.ToString
-                                dA18_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                dA18_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                dA18_Name = SubNode.Attributes("Name").Value
+                                dA18_Path = SubNode.Attributes("Path").Value
+                                dA18_BookMark = SubNode.Attributes("BookMark").Value
+                                dA18_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                dA18_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 2
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(1).Nodes.Add(newNode)
 
                             Case "dA19"
-                                dA19_Name = SubNode.Attributes("Name").Value.ToString
-                                dA19_Path = SubNode.Attributes("Path").Value.ToString
-                                dA19_BookMark = SubNode.Attributes("BookMark").Value.ToString
-                                dA19_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                dA19_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                dA19_Name = SubNode.Attributes("Name").Value
+                                dA19_Path = SubNode.Attributes("Path").Value
+                                dA19_BookMark = SubNode.Attributes("BookMark").Value
+                                dA19_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                dA19_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 2
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(1).Nodes.Add(newNode)
 
                             Case "dA20"
-                                dA20_Name = SubNode.Attributes("Name").Value.ToString
-                                dA20_Path = SubNode.Attributes("Path").Value.ToString
-                                dA20_BookMark = SubNode.Attributes("BookMark").Value.ToString
-                                dA20_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                dA20_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                dA20_Name = SubNode.Attributes("Name").Value
+                                dA20_Path = SubNode.Attributes("Path").Value
+                                dA20_BookMark = SubNode.Attributes("BookMark").Value
+                                dA20_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                dA20_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 2
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(1).Nodes.Add(newNode)
 
                             Case "dA21"
-                                dA21_Name = SubNode.Attributes("Name").Value.ToString
-                                dA21_Path = SubNode.Attributes("Path").Value.ToString
-                                dA21_BookMark = SubNode.Attributes("BookMark").Value.ToString
-                                dA21_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                dA21_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                dA21_Name = SubNode.Attributes("Name").Value
+                                dA21_Path = SubNode.Attributes("Path").Value
+                                dA21_BookMark = SubNode.Attributes("BookMark").Value
+                                dA21_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                dA21_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 2
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(1).Nodes.Add(newNode)
 
                             Case "dA22"
-                                dA22_Name = SubNode.Attributes("Name").Value.ToString
-                                dA22_Path = SubNode.Attributes("Path").Value.ToString
-                                dA22_BookMark = SubNode.Attributes("BookMark").Value.ToString
-                                dA22_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                dA22_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                dA22_Name = SubNode.Attributes("Name").Value
+                                dA22_Path = SubNode.Attributes("Path").Value
+                                dA22_BookMark = SubNode.Attributes("BookMark").Value
+                                dA22_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                dA22_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 2
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(1).Nodes.Add(newNode)
                             Case "dA23"
-                                dA23_Name = SubNode.Attributes("Name").Value.ToString
-                                dA23_Path = SubNode.Attributes("Path").Value.ToString
-                                dA23_BookMark = SubNode.Attributes("BookMark").Value.ToString
-                                dA23_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                dA23_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                dA23_Name = SubNode.Attributes("Name").Value
+                                dA23_Path = SubNode.Attributes("Path").Value
+                                dA23_BookMark = SubNode.Attributes("BookMark").Value
+                                dA23_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                dA23_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 2
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(1).Nodes.Add(newNode)
 
                             Case "dA24"
-                                dA24_Name = SubNode.Attributes("Name").Value.ToString
-                                dA24_Path = SubNode.Attributes("Path").Value.ToString
-                                dA24_BookMark = SubNode.Attributes("BookMark").Value.ToString
-                                dA24_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                dA24_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                dA24_Name = SubNode.Attributes("Name").Value
+                                dA24_Path = SubNode.Attributes("Path").Value
+                                dA24_BookMark = SubNode.Attributes("BookMark").Value
+                                dA24_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                dA24_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 2
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(1).Nodes.Add(newNode)
                             Case "dA25"
-                                dA25_Name = SubNode.Attributes("Name").Value.ToString
-                                dA25_Path = SubNode.Attributes("Path").Value.ToString
-                                dA25_BookMark = SubNode.Attributes("BookMark").Value.ToString
-                                dA25_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                dA25_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                dA25_Name = SubNode.Attributes("Name").Value
+                                dA25_Path = SubNode.Attributes("Path").Value
+                                dA25_BookMark = SubNode.Attributes("BookMark").Value
+                                dA25_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                dA25_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 2
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(1).Nodes.Add(newNode)
                             Case "dAX1"
-                                dAX1_Name = SubNode.Attributes("Name").Value.ToString
-                                dAX1_Path = SubNode.Attributes("Path").Value.ToString
-                                dAX1_BookMark = SubNode.Attributes("BookMark").Value.ToString
-                                dAX1_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                dAX1_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                dAX1_Name = SubNode.Attributes("Name").Value
+                                dAX1_Path = SubNode.Attributes("Path").Value
+                                dAX1_BookMark = SubNode.Attributes("BookMark").Value
+                                dAX1_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                dAX1_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 2
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(1).Nodes.Add(newNode)
                             Case "dAX2"
-                                dAX2_Name = SubNode.Attributes("Name").Value.ToString
-                                dAX2_Path = SubNode.Attributes("Path").Value.ToString
-                                dAX2_BookMark = SubNode.Attributes("BookMark").Value.ToString
-                                dAX2_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                dAX2_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                dAX2_Name = SubNode.Attributes("Name").Value
+                                dAX2_Path = SubNode.Attributes("Path").Value
+                                dAX2_BookMark = SubNode.Attributes("BookMark").Value
+                                dAX2_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                dAX2_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 2
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(1).Nodes.Add(newNode)
@@ -268,73 +268,73 @@ Partial Public Class frmSchema
                             ' guidance attributes. Their tree nodes are the designer's fixed
                             ' nodes tagged path1 to path3, so no node is added here.
                             Case "path1"
-                                path1_Name = SubNode.Attributes("Name").Value.ToString
-                                path1_Path = SubNode.Attributes("Path").Value.ToString
-                                path1_BookMark = SubNode.Attributes("BookMark").Value.ToString
+                                path1_Name = SubNode.Attributes("Name").Value
+                                path1_Path = SubNode.Attributes("Path").Value
+                                path1_BookMark = SubNode.Attributes("BookMark").Value
                             Case "path2"
-                                path2_Name = SubNode.Attributes("Name").Value.ToString
-                                path2_Path = SubNode.Attributes("Path").Value.ToString
-                                path2_BookMark = SubNode.Attributes("BookMark").Value.ToString
+                                path2_Name = SubNode.Attributes("Name").Value
+                                path2_Path = SubNode.Attributes("Path").Value
+                                path2_BookMark = SubNode.Attributes("BookMark").Value
                             Case "path3"
-                                path3_Name = SubNode.Attributes("Name").Value.ToString
-                                path3_Path = SubNode.Attributes("Path").Value.ToString
-                                path3_BookMark = SubNode.Attributes("BookMark").Value.ToString
+                                path3_Name = SubNode.Attributes("Name").Value
+                                path3_Path = SubNode.Attributes("Path").Value
+                                path3_BookMark = SubNode.Attributes("BookMark").Value
 
                             ' Process entries need Name, OGCGuidance and UserGuidance, but no Path
                             ' or BookMark. They go under the process branch, Nodes(2), with image
                             ' 0 and selected image 1.
                             Case "Process1"
-                                Process1_Name = SubNode.Attributes("Name").Value.ToString
-                                Process1_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                Process1_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                Process1_Name = SubNode.Attributes("Name").Value
+                                Process1_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                Process1_UserGuidance = SubNode.Attributes("UserGuidance").Value
 
                                 newNode.ImageIndex = 0
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(2).Nodes.Add(newNode)
                             Case "Process2"
-                                Process2_Name = SubNode.Attributes("Name").Value.ToString
-                                Process2_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                Process2_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                Process2_Name = SubNode.Attributes("Name").Value
+                                Process2_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                Process2_UserGuidance = SubNode.Attributes("UserGuidance").Value
 
                                 newNode.ImageIndex = 0
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(2).Nodes.Add(newNode)
                             Case "Process3"
-                                Process3_Name = SubNode.Attributes("Name").Value.ToString
-                                Process3_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                Process3_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                Process3_Name = SubNode.Attributes("Name").Value
+                                Process3_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                Process3_UserGuidance = SubNode.Attributes("UserGuidance").Value
 
                                 newNode.ImageIndex = 0
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(2).Nodes.Add(newNode)
                             Case "Process4"
-                                Process4_Name = SubNode.Attributes("Name").Value.ToString
-                                Process4_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                Process4_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                Process4_Name = SubNode.Attributes("Name").Value
+                                Process4_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                Process4_UserGuidance = SubNode.Attributes("UserGuidance").Value
 
                                 newNode.ImageIndex = 0
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(2).Nodes.Add(newNode)
                             Case "Process5"
-                                Process5_Name = SubNode.Attributes("Name").Value.ToString
-                                Process5_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                Process5_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                Process5_Name = SubNode.Attributes("Name").Value
+                                Process5_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                Process5_UserGuidance = SubNode.Attributes("UserGuidance").Value
 
                                 newNode.ImageIndex = 0
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(2).Nodes.Add(newNode)
                             Case "Process6"
-                                Process6_Name = SubNode.Attributes("Name").Value.ToString
-                                Process6_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                Process6_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                Process6_Name = SubNode.Attributes("Name").Value
+                                Process6_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                Process6_UserGuidance = SubNode.Attributes("UserGuidance").Value
 
                                 newNode.ImageIndex = 0
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(2).Nodes.Add(newNode)
                             Case "Process7"
-                                Process7_Name = SubNode.Attributes("Name").Value.ToString
-                                Process7_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                Process7_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                Process7_Name = SubNode.Attributes("Name").Value
+                                Process7_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                Process7_UserGuidance = SubNode.Attributes("UserGuidance").Value
 
                                 newNode.ImageIndex = 0
                                 newNode.SelectedImageIndex = 1
@@ -344,284 +344,284 @@ Partial Public Class frmSchema
                             ' image 3 and selected image 1. Ids run from activity1 to activity40.
                             ' A forty-first activity in the file is dropped by the Select.
                             Case "activity1"
-                                activity1_Name = SubNode.Attributes("Name").Value.ToString
-                                activity1_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity1_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity1_Name = SubNode.Attributes("Name").Value
+                                activity1_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity1_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity2"
-                                activity2_Name = SubNode.Attributes("Name").Value.ToString
-                                activity2_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity2_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity2_Name = SubNode.Attributes("Name").Value
+                                activity2_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity2_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity3"
-                                activity3_Name = SubNode.Attributes("Name").Value.ToString
-                                activity3_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity3_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity3_Name = SubNode.Attributes("Name").Value
+                                activity3_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity3_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity4"
-                                activity4_Name = SubNode.Attributes("Name").Value.ToString
-                                activity4_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity4_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity4_Name = SubNode.Attributes("Name").Value
+                                activity4_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity4_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity5"
-                                activity5_Name = SubNode.Attributes("Name").Value.ToString
-                                activity5_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity5_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity5_Name = SubNode.Attributes("Name").Value
+                                activity5_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity5_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity6"
-                                activity6_Name = SubNode.Attributes("Name").Value.ToString
-                                activity6_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity6_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity6_Name = SubNode.Attributes("Name").Value
+                                activity6_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity6_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity7"
-                                activity7_Name = SubNode.Attributes("Name").Value.ToString
-                                activity7_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity7_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity7_Name = SubNode.Attributes("Name").Value
+                                activity7_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity7_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity8"
-                                activity8_Name = SubNode.Attributes("Name").Value.ToString
-                                activity8_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity8_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity8_Name = SubNode.Attributes("Name").Value
+                                activity8_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity8_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity9"
-                                activity9_Name = SubNode.Attributes("Name").Value.ToString
-                                activity9_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity9_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity9_Name = SubNode.Attributes("Name").Value
+                                activity9_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity9_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity10"
-                                activity10_Name = SubNode.Attributes("Name").Value.ToString
-                                activity10_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity10_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity10_Name = SubNode.Attributes("Name").Value
+                                activity10_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity10_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity11"
-                                activity11_Name = SubNode.Attributes("Name").Value.ToString
-                                activity11_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity11_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity11_Name = SubNode.Attributes("Name").Value
+                                activity11_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity11_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity12"
-                                activity12_Name = SubNode.Attributes("Name").Value.ToString
-                                activity12_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity12_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity12_Name = SubNode.Attributes("Name").Value
+                                activity12_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity12_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity13"
-                                activity13_Name = SubNode.Attributes("Name").Value.ToString
-                                activity13_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity13_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity13_Name = SubNode.Attributes("Name").Value
+                                activity13_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity13_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity14"
-                                activity14_Name = SubNode.Attributes("Name").Value.ToString
-                                activity14_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity14_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity14_Name = SubNode.Attributes("Name").Value
+                                activity14_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity14_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity15"
-                                activity15_Name = SubNode.Attributes("Name").Value.ToString
-                                activity15_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity15_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity15_Name = SubNode.Attributes("Name").Value
+                                activity15_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity15_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity16"
-                                activity16_Name = SubNode.Attributes("Name").Value.ToString
-                                activity16_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity16_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity16_Name = SubNode.Attributes("Name").Value
+                                activity16_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity16_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity17"
-                                activity17_Name = SubNode.Attributes("Name").Value.ToString
-                                activity17_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity17_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity17_Name = SubNode.Attributes("Name").Value
+                                activity17_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity17_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity18"
-                                activity18_Name = SubNode.Attributes("Name").Value.ToString
-                                activity18_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity18_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity18_Name = SubNode.Attributes("Name").Value
+                                activity18_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity18_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity19"
-                                activity19_Name = SubNode.Attributes("Name").Value.ToString
-                                activity19_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity19_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity19_Name = SubNode.Attributes("Name").Value
+                                activity19_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity19_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity20"
-                                activity20_Name = SubNode.Attributes("Name").Value.ToString
-                                activity20_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity20_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity20_Name = SubNode.Attributes("Name").Value
+                                activity20_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity20_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity21"
-                                activity21_Name = SubNode.Attributes("Name").Value.ToString
-                                activity21_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity21_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity21_Name = SubNode.Attributes("Name").Value
+                                activity21_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity21_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity22"
-                                activity22_Name = SubNode.Attributes("Name").Value.ToString
-                                activity22_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity22_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity22_Name = SubNode.Attributes("Name").Value
+                                activity22_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity22_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity23"
-                                activity23_Name = SubNode.Attributes("Name").Value.ToString
-                                activity23_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity23_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity23_Name = SubNode.Attributes("Name").Value
+                                activity23_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity23_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity24"
-                                activity24_Name = SubNode.Attributes("Name").Value.ToString
-                                activity24_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity24_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity24_Name = SubNode.Attributes("Name").Value
+                                activity24_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity24_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity25"
-                                activity25_Name = SubNode.Attributes("Name").Value.ToString
-                                activity25_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity25_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity25_Name = SubNode.Attributes("Name").Value
+                                activity25_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity25_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
 
                             Case "activity26"
-                                activity26_Name = SubNode.Attributes("Name").Value.ToString
-                                activity26_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity26_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity26_Name = SubNode.Attributes("Name").Value
+                                activity26_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity26_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
 
                             Case "activity27"
-                                activity27_Name = SubNode.Attributes("Name").Value.ToString
-                                activity27_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity27_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity27_Name = SubNode.Attributes("Name").Value
+                                activity27_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity27_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity28"
-                                activity28_Name = SubNode.Attributes("Name").Value.ToString
-                                activity28_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity28_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity28_Name = SubNode.Attributes("Name").Value
+                                activity28_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity28_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity29"
-                                activity29_Name = SubNode.Attributes("Name").Value.ToString
-                                activity29_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity29_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity29_Name = SubNode.Attributes("Name").Value
+                                activity29_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity29_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity30"
-                                activity30_Name = SubNode.Attributes("Name").Value.ToString
-                                activity30_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity30_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity30_Name = SubNode.Attributes("Name").Value
+                                activity30_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity30_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity31"
-                                activity31_Name = SubNode.Attributes("Name").Value.ToString
-                                activity31_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity31_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity31_Name = SubNode.Attributes("Name").Value
+                                activity31_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity31_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity32"
-                                activity32_Name = SubNode.Attributes("Name").Value.ToString
-                                activity32_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity32_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity32_Name = SubNode.Attributes("Name").Value
+                                activity32_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity32_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity33"
-                                activity33_Name = SubNode.Attributes("Name").Value.ToString
-                                activity33_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity33_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity33_Name = SubNode.Attributes("Name").Value
+                                activity33_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity33_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity34"
-                                activity34_Name = SubNode.Attributes("Name").Value.ToString
-                                activity34_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity34_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity34_Name = SubNode.Attributes("Name").Value
+                                activity34_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity34_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity35"
-                                activity35_Name = SubNode.Attributes("Name").Value.ToString
-                                activity35_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity35_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity35_Name = SubNode.Attributes("Name").Value
+                                activity35_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity35_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity36"
-                                activity36_Name = SubNode.Attributes("Name").Value.ToString
-                                activity36_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity36_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity36_Name = SubNode.Attributes("Name").Value
+                                activity36_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity36_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity37"
-                                activity37_Name = SubNode.Attributes("Name").Value.ToString
-                                activity37_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity37_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity37_Name = SubNode.Attributes("Name").Value
+                                activity37_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity37_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity38"
-                                activity38_Name = SubNode.Attributes("Name").Value.ToString
-                                activity38_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity38_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity38_Name = SubNode.Attributes("Name").Value
+                                activity38_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity38_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity39"
-                                activity39_Name = SubNode.Attributes("Name").Value.ToString
-                                activity39_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity39_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity39_Name = SubNode.Attributes("Name").Value
+                                activity39_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity39_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)
                             Case "activity40"
-                                activity40_Name = SubNode.Attributes("Name").Value.ToString
-                                activity40_OGCGuidance = SubNode.Attributes("OGCGuidance").Value.ToString
-                                activity40_UserGuidance = SubNode.Attributes("UserGuidance").Value.ToString
+                                activity40_Name = SubNode.Attributes("Name").Value
+                                activity40_OGCGuidance = SubNode.Attributes("OGCGuidance").Value
+                                activity40_UserGuidance = SubNode.Attributes("UserGuidance").Value
                                 newNode.ImageIndex = 3
                                 newNode.SelectedImageIndex = 1
                                 TreeView1.Nodes(0).Nodes(0).Nodes.Add(newNode)

@@ -34,9 +34,9 @@ Module m_MyProjects
 
                 If xmlNodeMyProject.Attributes.Item("ProjectPrefixName").Value <> "" Then
 
-                    Dim PrefixName As String = xmlNodeMyProject.Attributes.Item("ProjectPrefixName").Value.ToString
+                    Dim PrefixName As String = xmlNodeMyProject.Attributes.Item("ProjectPrefixName").Value
 
-                    Dim SaveLocation As String = xmlNodeMyProject.Attributes.Item("ProjectSaveLocation").Value.ToString
+                    Dim SaveLocation As String = xmlNodeMyProject.Attributes.Item("ProjectSaveLocation").Value
 
                     ' For example, C:\Maps and Alpha give C:\Maps\Alpha\Alpha - Cockpit des
                     ' Projekts.mmap.
