@@ -80,14 +80,13 @@ Partial Module NewProject
     End Sub
     Private Sub RenameTemplates(ByVal strDirectory As String)
 
-        Dim SourceDirectory As New System.IO.DirectoryInfo(strDirectory)
+        Dim targetDirectory As New System.IO.DirectoryInfo(strDirectory)
         Dim newName As String
 
 
         Try
             ' GetFiles returns only top-level files. Files in subfolders are not renamed here.
-            Dim filesToCopy As IO.FileInfo() = SourceDirectory.GetFiles()
-            For Each currentFile As IO.FileInfo In filesToCopy
+            For Each currentFile As IO.FileInfo In targetDirectory.GetFiles()
 
                 ' Running this twice on the same folder prefixes the names again, giving "ABC -
                 ' ABC - file".

@@ -20,8 +20,7 @@ Public Module ViewNavigation
             End If
 
             If Path.GetExtension(sPath).ToLower = ".mmap" Then
-                Dim oDoc As Mindjet.MindManager.Interop.Document = Connect.o_MM.Documents.Open(sPath)
-                oDoc.Activate()
+                Connect.o_MM.Documents.Open(sPath).Activate()
             Else
                 Process.Start(sPath)
             End If

@@ -253,16 +253,14 @@ Public Class ogcGuidance
 
     Public Shared Sub General()
         Try
-            Dim oMM As Mindjet.MindManager.Interop.Application = Connect.o_MM
-            Dim commonPath As String = ""
-            commonPath = Connect.commonPath & "\OPTi-P2V2\"
+            Dim dataFolder As String = Connect.commonPath & "\OPTi-P2V2\"
 
             Connect.OGCTpaneOPV2.Width = 400
 
             Connect.OGCTpaneOPV2.Activate()
             Connect.OGCTpaneOPV2.Visible = True
             Connect.OGCTpaneOPV2.TabVisible = False
-            Connect.OTPOPV2.ogcBrowser = commonPath & pLang & "\Guidance Templates\index.html"
+            Connect.OTPOPV2.ogcBrowser = dataFolder & pLang & "\Guidance Templates\index.html"
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & vbCrLf & ". Stack: " & ex.StackTrace)
         End Try

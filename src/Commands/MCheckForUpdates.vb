@@ -50,31 +50,29 @@ Module MCheckForUpdates
     'For obtaining the assemblies version
     Public Function Version() As String
         Dim fvi As FileVersionInfo = FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetExecutingAssembly().Location)
-        Dim ver As String = fvi.FileMajorPart & "." & fvi.FileMinorPart
-        Return ver
+        Return fvi.FileMajorPart & "." & fvi.FileMinorPart
 
     End Function
     '-----------------------------------------------------------------------'
 
     'Checking for updates
     Public Function CheckUpdates() As Boolean
-        Dim boolTrue As Boolean = True
-        Dim boolFalse As Boolean
+        Dim updateAvailable As Boolean
         Dim UpdateCheck As String = "http://support.vendor.example/Add-inUpdateChecks/OP.DE." & Version() & ".txt"
 
         ' An update is offered only when the main site answers but no file exists for this
         ' version. A file for this version means it is current, and an unreachable site means no
         ' update.
-        If UrlIsValid("http://www.vendor.example") = boolTrue Then
+        If UrlIsValid("http://www.vendor.example") Then
             If UrlIsValid(UpdateCheck) Then
-                boolFalse = False
+                updateAvailable = False
             Else
-                boolFalse = True
+                updateAvailable = True
             End If
         Else
-            boolFalse = False
+            updateAvailable = False
         End If
-        Return boolFalse
+        Return updateAvailable
     End Function
     '------------------------------------------------------------------------'
     '*******************************************************************
