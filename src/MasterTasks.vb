@@ -143,14 +143,11 @@ Module MasterTasks
             ' dialog.
             Dim pStartDate As Date = My.Settings.PlannedStartDate
             Dim pEndDate As Date = My.Settings.PlannedEndDate
-            Dim diff2 As TimeSpan = pEndDate.Subtract(pStartDate)
-            Dim pTimeSpan As Integer = CountWeekDays(pStartDate, pEndDate)
+            Dim totalWeekDays As Integer = CountWeekDays(pStartDate, pEndDate)
 
-            Dim rStartDate As Date = Date.Now
-            Dim diff1 As TimeSpan = rStartDate.Subtract(pStartDate)
-            Dim rActual As Integer = CountWeekDays(pStartDate, Date.Now)
+            Dim elapsedWeekDays As Integer = CountWeekDays(pStartDate, Date.Now)
 
-            Dim rRemaining As Integer = CountWeekDays(Date.Today, pEndDate)
+            Dim remainingWeekDays As Integer = CountWeekDays(Date.Today, pEndDate)
 
             Dim frmProps As New frmProjectProperties
 
@@ -158,19 +155,19 @@ Module MasterTasks
             frmProps.Label14.Text = My.Settings.ProjectManager
             frmProps.Label15.Text = pStartDate.ToShortDateString
             frmProps.Label16.Text = pEndDate.ToShortDateString
-            frmProps.totalDays.Text = (pTimeSpan).ToString
+            frmProps.totalDays.Text = totalWeekDays.ToString
             frmProps.ComboBox1.Text = My.Settings.ProjectStatus
             ' The value is clamped to Maximum because a ProgressBar throws when Value exceeds it.
-            frmProps.ProgressBar1.Maximum = pTimeSpan
-            If rActual >= pTimeSpan Then
-                frmProps.ProgressBar1.Value = pTimeSpan
-                frmProps.elapsedDays.Text = (pTimeSpan).ToString
+            frmProps.ProgressBar1.Maximum = totalWeekDays
+            If elapsedWeekDays >= totalWeekDays Then
+                frmProps.ProgressBar1.Value = totalWeekDays
+                frmProps.elapsedDays.Text = totalWeekDays.ToString
             Else
-                frmProps.ProgressBar1.Value = rActual
+                frmProps.ProgressBar1.Value = elapsedWeekDays
                 ' Both counts include today when today is a weekday, so elapsed plus remaining can
                 ' exceed the total by one. Example: start Monday, today Wednesday, end the
                 ' following Friday gives "3/8" against a total of 10.
-                frmProps.elapsedDays.Text = rActual.ToString + "/" & rRemaining
+                frmProps.elapsedDays.Text = elapsedWeekDays.ToString + "/" & remainingWeekDays
             End If
             frmProps.RichTextBox1.Text = My.Settings.ProjectComments
 
@@ -359,21 +356,21 @@ Module MasterTasks
     End Sub
 
     ''' <summary>
-    ''' Counts Monday to Friday from SLADate to DevDate with both ends included, then subtracts one
+    ''' Counts Monday to Friday from startDate to endDate with both ends included, then subtracts one
     ''' for each listed day it passes. Example: Monday to Friday of the same week gives 5. If
-    ''' SLADate is after DevDate, it returns 0.
+    ''' startDate is after endDate, it returns 0.
     ''' </summary>
-    Public Function CountWeekDays(ByVal SLADate As Date, ByVal DevDate As Date) As Integer
+    Public Function CountWeekDays(ByVal startDate As Date, ByVal endDate As Date) As Integer
         CountWeekDays = 0
-        Dim WkDay As Date = SLADate
+        Dim WkDay As Date = startDate
         Try
-            While WkDay <= DevDate
+            While WkDay <= endDate
                 If Weekday(WkDay, vbSunday) <> vbSunday And _
                     Weekday(WkDay, vbSunday) <> vbSaturday Then
                     CountWeekDays = CountWeekDays + 1
                 End If
 
-                ' DateSerial yields midnight, while WkDay keeps the time of day from SLADate. A
+                ' DateSerial yields midnight, while WkDay keeps the time of day from startDate. A
                 ' start date with a time part never matches these days.
                 If WkDay = DateSerial(2004, 1, 1) Or WkDay = DateSerial(2004, 1, 2) _
                     Or WkDay = DateSerial(2004, 4, 9) _
@@ -397,7 +394,7 @@ Module MasterTasks
     ''' orange from 75 up to but not including 100, and green at exactly 100.
     ''' </summary>
     Public Sub pHealthCheckCommand()
-        Dim oUnTopic, oNodeTopic As Topic
+        Dim oCentralTopic, oNodeTopic As Topic
         Dim oDoc As Document
         Dim progressLevel As Double
         Dim filePath As String = My.Settings.ProjectSaveLocation & "\" & My.Settings.ProjectPrefixName & "\" & My.Settings.ProjectPrefixName & " - Health Check.mmap"
@@ -409,11 +406,11 @@ Module MasterTasks
 
         oDoc = Connect.o_MM.Documents.Open(filePath, , True)
         oDoc.Zoom(MmZoomOption.mmZoomOptionFitToMap)
-        oUnTopic = oDoc.CentralTopic
+        oCentralTopic = oDoc.CentralTopic
 
         Try
 
-            For Each oNodeTopic In oUnTopic.SubTopics
+            For Each oNodeTopic In oCentralTopic.SubTopics
                 iterator = oNodeTopic.NewTopicFinder
                 '---- set criteria (set CriteriaMask & necessary values---------------------------
                 iterator.IncludeTopicTypes = 0
@@ -501,7 +498,7 @@ Module MasterTasks
             Dim sFolder As String = My.Settings.ProjectSaveLocation & "\" & My.Settings.ProjectPrefixName & "\Projektdokumente"
             Dim oDI As New System.IO.DirectoryInfo(sFolder)
             Dim oDInfo As System.IO.DirectoryInfo
-            Dim oDInfo2 As System.IO.FileSystemInfo
+            Dim oSubFile As System.IO.FileSystemInfo
 
             '---- set main folder ---------------------------------
             For Each oDInfo In oDI.GetDirectories
@@ -513,13 +510,10 @@ Module MasterTasks
                 oTopic.TextColor.SetARGB(255, 7, 0, 105)
 
                 '---- then main files / folder ---------------------------------
-                Dim dir As String = oDInfo.FullName
-                'Creates a new DirectoryInfo object
-
-                Dim drctNfo As New System.IO.DirectoryInfo(dir)
+                Dim oFolderInfo As New System.IO.DirectoryInfo(oDInfo.FullName)
                 Dim fI As System.IO.FileSystemInfo, dI As System.IO.DirectoryInfo
 
-                For Each fI In drctNfo.GetFiles()
+                For Each fI In oFolderInfo.GetFiles()
                     oTopic = oTopic.AddSubTopic(fI.Name)
                     oTopic.CreateHyperlink(fI.FullName)
                     oTopic.Shape.SetTypes(MmStandardTopicShape.mmStandardTopicShapeNone, MmFloatingTopicShape.mmFloatingTopicShapeNone, MmCalloutTopicShape.mmCalloutTopicShapeNone)
@@ -535,15 +529,15 @@ Module MasterTasks
 
                 '---- then sub folders / files ---------------------------------
 
-                For Each dI In drctNfo.GetDirectories()
+                For Each dI In oFolderInfo.GetDirectories()
                     oTopic = oTopic.AddSubTopic(dI.Name)
                     oTopic.CreateHyperlink(dI.FullName)
                     oTopic.Shape.SetTypes(MmStandardTopicShape.mmStandardTopicShapeRoundedRectangle, MmFloatingTopicShape.mmFloatingTopicShapeNone, MmCalloutTopicShape.mmCalloutTopicShapeNone)
                     oTopic.FillColor.SetARGB(255, 204, 204, 232)
                     oTopic.TextColor.SetARGB(255, 7, 0, 105)
-                    For Each oDInfo2 In dI.GetFiles()
-                        oTopic = oTopic.AddSubTopic(oDInfo2.Name)
-                        oTopic.CreateHyperlink(oDInfo2.FullName)
+                    For Each oSubFile In dI.GetFiles()
+                        oTopic = oTopic.AddSubTopic(oSubFile.Name)
+                        oTopic.CreateHyperlink(oSubFile.FullName)
                         oTopic.Shape.SetTypes(MmStandardTopicShape.mmStandardTopicShapeNone, MmFloatingTopicShape.mmFloatingTopicShapeNone, MmCalloutTopicShape.mmCalloutTopicShapeNone)
                         oTopic.TextColor.SetARGB(255, 7, 0, 105)
                         oTopic.FillColor.SetARGB(255, 255, 255, 255)
@@ -551,7 +545,7 @@ Module MasterTasks
                         oTopic.Font.Bold = False
                         oTopic.Font.Size = 10
                         oTopic = oTopic.ParentTopic
-                    Next oDInfo2
+                    Next oSubFile
                     ' Returns from the subfolder topic to the main folder topic before the next
                     ' subfolder is added.
                     oTopic = oTopic.ParentTopic
@@ -811,10 +805,10 @@ Module MasterTasks
     ''' Renames the selected stage topic and its folder, then replaces its notes.
     ''' </summary>
     Public Sub editStage()
-        Dim sOldStageName As String
+        Dim sNewStageName As String
 
         Dim sCurrDir As String = My.Settings.ProjectSaveLocation & "\" & My.Settings.ProjectPrefixName & "\Projektdokumente\Phasenplaene\" & DirName
-        sOldStageName = stageName
+        sNewStageName = stageName
 
         Try
             If System.IO.Directory.Exists(sCurrDir) Then
@@ -830,11 +824,11 @@ Module MasterTasks
                 oSelection.Notes.Insert(stageComments)
                 oSelection.Notes.Commit()
 
-                ' sOldStageName holds the new name taken from stageName, while DirName holds the
+                ' sNewStageName holds the new name taken from stageName, while DirName holds the
                 ' title captured before the dialog. The folder is renamed only when the two
                 ' differ. RenameDirectory takes only the new name, not a full path.
-                If sCurrDir <> My.Settings.ProjectSaveLocation & "\" & My.Settings.ProjectPrefixName & "\Projektdokumente\Phasenplaene\" & sOldStageName Then
-                    Microsoft.VisualBasic.FileIO.FileSystem.RenameDirectory(sCurrDir, sOldStageName)
+                If sCurrDir <> My.Settings.ProjectSaveLocation & "\" & My.Settings.ProjectPrefixName & "\Projektdokumente\Phasenplaene\" & sNewStageName Then
+                    Microsoft.VisualBasic.FileIO.FileSystem.RenameDirectory(sCurrDir, sNewStageName)
                 End If
             Else
                 MsgBox("Der (die) von Ihnen bearbeitete Phase existiert nicht im Projektsystem.", MsgBoxStyle.Information, "OPTi-P2 Mitteilung")

@@ -73,9 +73,8 @@ Partial Module NewProject
                     ' Only topics carrying this attribute namespace are changed. All other topics
                     ' only advance the progress bar.
                     If o_Topic.HasAttributesNamespace("http://www.olympic-limited.co.uk") = True Then
-                        Dim t_id As String = o_Topic.Attributes.Item("http://www.olympic-limited.co.uk").GetAttributeValue("TopicId")
-                        Dim t_ug As String = o_Topic.Attributes.Item("http://www.olympic-limited.co.uk").GetAttributeValue("UserURL")
-                        Dim lm As String
+                        Dim topicId As String = o_Topic.Attributes.Item("http://www.olympic-limited.co.uk").GetAttributeValue("TopicId")
+                        Dim linkedMap As String
                         ' The label is cleared on every topic with the namespace before the id is
                         ' checked, so unmatched ids lose their label too.
                         o_Topic.TopicLabel = ""
@@ -87,7 +86,7 @@ Partial Module NewProject
                         ' has t1 to t5 (31 to 35) and _a7 has t1 to t5 (36 to 40). For example,
                         ' "_a3t2" is 6 + 5 + 2 = 13, so it uses activity13ug. If a template gains
                         ' or loses an activity, every later number in this table shifts.
-                        Select Case t_id
+                        Select Case topicId
 
 
                             Case "_a1"
@@ -391,13 +390,13 @@ Partial Module NewProject
                         ' This is read for every topic that carries the namespace, including ids
                         ' that no case matched. Sub-map links therefore do not depend on the id
                         ' table above.
-                        lm = o_Topic.Attributes("http://www.olympic-limited.co.uk").GetAttributeValue("LinkedMap")
+                        linkedMap = o_Topic.Attributes("http://www.olympic-limited.co.uk").GetAttributeValue("LinkedMap")
 
                         ' The template marks "no sub-map" with the literal text "null", not with
                         ' an empty or missing value. Any other text is passed to linkMaps as the
                         ' linked map.
-                        If Not lm = "null" Then
-                            linkMaps(lm, o_Topic)
+                        If Not linkedMap = "null" Then
+                            linkMaps(linkedMap, o_Topic)
                         End If
 
                     End If

@@ -32,10 +32,10 @@ Partial Module NewProject
             ' path opened below and the relative link above must name the same file. Example:
             ' ProjectSaveLOcation "D:\Projekte", ProjectPrefixName "P1" and LinkedMap "Plan" give
             ' "D:\Projekte\P1\Project Framework\P1 - Plan".
-            Dim FileIOPermission = New System.Security.Permissions.FileIOPermission(Security.Permissions.FileIOPermissionAccess.Write, ProjectLocation + "\Project Framework\" + Connect.ProjectPrefixName + " - " + LinkedMap)
+            Dim writePermission = New System.Security.Permissions.FileIOPermission(Security.Permissions.FileIOPermissionAccess.Write, ProjectLocation + "\Project Framework\" + Connect.ProjectPrefixName + " - " + LinkedMap)
             ' The assertion holds for this method's stack frame until RevertAll at the end or until
             ' the method returns.
-            FileIOPermission.Assert()
+            writePermission.Assert()
 
             ' LinkedMap is used as the file name exactly as given, so it must include any
             ' extension the file has. Only the cockpit name in BuildFramework adds ".mmap" itself.
@@ -62,9 +62,9 @@ Partial Module NewProject
                 ' the same namespace.
                 If mTopic.HasAttributesNamespace("http://www.brimevia.co.uk") = True Then
 
-                    ' intTopicID holds the TopicId text, which is compared with string ids such as
+                    ' strTopicID holds the TopicId text, which is compared with string ids such as
                     ' "_a1t1" below.
-                    Dim intTopicID As String = mTopic.Attributes("http://www.brimevia.co.uk").GetAttributeValue("TopicId")
+                    Dim strTopicID As String = mTopic.Attributes("http://www.brimevia.co.uk").GetAttributeValue("TopicId")
                     Dim strDocumentID As String = mTopic.Attributes("http://www.brimevia.co.uk").GetAttributeValue("DocId")
                     Dim strFolderID As String = mTopic.Attributes("http://www.brimevia.co.uk").GetAttributeValue("FolderId")
                     ' strThisLinkedMap is used only by the LM1 and LM2 cases, which pass it to
@@ -72,8 +72,6 @@ Partial Module NewProject
                     Dim strThisLinkedMap As String = mTopic.Attributes("http://www.brimevia.co.uk").GetAttributeValue("LinkedMap")
                     ' tType is checked after both id selects.
                     tType = mTopic.Attributes("http://www.brimevia.co.uk").GetAttributeValue("Type")
-                    Dim strOGCURL = mTopic.Attributes("http://www.brimevia.co.uk").GetAttributeValue("OGCURL")
-                    Dim struserURL = mTopic.Attributes("http://www.brimevia.co.uk").GetAttributeValue("UserURL")
 
                     ' Build Project frame work 
                     Select Case strDocumentID
@@ -217,7 +215,7 @@ Partial Module NewProject
                     ' new-document marker. Select Case runs only the first matching case, so an id
                     ' listed twice would only ever run its first branch; each id currently appears
                     ' once.
-                    Select Case intTopicID
+                    Select Case strTopicID
                         ' Each plain activity id _aXtY maps to a running activityNug value counted
                         ' across activities in order. Activity 1 has tasks 1 to 6 (activity1ug to
                         ' activity6ug). Activity 2 has 5 tasks (7 to 11), activity 3 has 8 (12 to
