@@ -251,15 +251,15 @@ Public Class frmCreateDocument
             If RadioButton1.Checked Then
                 Dim s As String = TextBox2.Text
                 Dim dl As New IO.FileInfo(tPath & ListBox1.SelectedItem.ToString)
-                Dim GetName As String = tPath & ListBox1.SelectedItem.ToString
-                Dim GetExt As String = dl.Extension
-                Dim nos As String = IO.Path.GetFileNameWithoutExtension(dl.Name)
-                If IO.File.Exists(GetName) Then
+                Dim templatePath As String = tPath & ListBox1.SelectedItem.ToString
+                Dim templateExt As String = dl.Extension
+                Dim templateBaseName As String = IO.Path.GetFileNameWithoutExtension(dl.Name)
+                If IO.File.Exists(templatePath) Then
                     ' The target name is prefix, template base name and identifier, joined by " -
                     ' ". Prefix "P01", template "Protokoll.docx" and identifier "Sitzung 3" give
                     ' "P01 - Protokoll - Sitzung 3.docx". If the target already exists, File.Copy
                     ' throws and the error handler reports it.
-                    IO.File.Copy(GetName, TextBox1.Text & "\" & My.Settings.ProjectPrefixName & " - " & nos & " - " & s & GetExt)
+                    IO.File.Copy(templatePath, TextBox1.Text & "\" & My.Settings.ProjectPrefixName & " - " & templateBaseName & " - " & s & templateExt)
                     MsgBox("Projektdokument ist erfolgreich angelegt.", MsgBoxStyle.Information, "OPTi-P2 Mitteilung")
                 Else
                     MsgBox("Auf die ausgewählte Vorlage kann nicht zugegriffen werden." & vbNewLine & "Bitte überprüfen Sie die Installation des Vorlagenverzeichnisses.", MsgBoxStyle.Information, "OPTi-P2 Mitteilung")
@@ -268,14 +268,14 @@ Public Class frmCreateDocument
             Else
                 Dim s As String = TextBox2.Text
                 Dim dl As New IO.FileInfo(tPath & ListBox1.SelectedItem.ToString)
-                Dim GetName As String = tPath & ListBox1.SelectedItem.ToString
-                Dim GetExt As String = dl.Extension
-                Dim nos As String = IO.Path.GetFileNameWithoutExtension(dl.Name)
-                If IO.File.Exists(GetName) Then
+                Dim templatePath As String = tPath & ListBox1.SelectedItem.ToString
+                Dim templateExt As String = dl.Extension
+                Dim templateBaseName As String = IO.Path.GetFileNameWithoutExtension(dl.Name)
+                If IO.File.Exists(templatePath) Then
                     ' The target folder is stageDir plus the chosen phase name. If no item is
                     ' selected, SelectedItem is Nothing and the error handler receives the
                     ' exception.
-                    IO.File.Copy(GetName, stageDir & ComboBox1.SelectedItem.ToString & "\" & My.Settings.ProjectPrefixName & " - " & nos & " - " & s & GetExt)
+                    IO.File.Copy(templatePath, stageDir & ComboBox1.SelectedItem.ToString & "\" & My.Settings.ProjectPrefixName & " - " & templateBaseName & " - " & s & templateExt)
                     MsgBox("Projektdokument ist erfolgreich angelegt.", MsgBoxStyle.Information, "OPTi-P2 Notification")
                 Else
                     MsgBox("Auf die ausgewählte Vorlage kann nicht zugegriffen werden." & vbNewLine & "Bitte überprüfen Sie die Installation des Vorlagenverzeichnisses.", MsgBoxStyle.Information, "OPTi-P2 Mitteilung")
@@ -290,13 +290,13 @@ Public Class frmCreateDocument
             If RadioButton3.Checked Then
                 Dim s As String = TextBox3.Text
                 Dim dl As New IO.FileInfo(tPath & ListBox2.SelectedItem.ToString)
-                Dim GetName As String = uPath & ListBox2.SelectedItem.ToString
-                Dim GetExt As String = dl.Extension
-                Dim nos As String = IO.Path.GetFileNameWithoutExtension(dl.Name)
-                If IO.File.Exists(GetName) Then
+                Dim templatePath As String = uPath & ListBox2.SelectedItem.ToString
+                Dim templateExt As String = dl.Extension
+                Dim templateBaseName As String = IO.Path.GetFileNameWithoutExtension(dl.Name)
+                If IO.File.Exists(templatePath) Then
                     ' Same naming rule as Button3: prefix, template base name and identifier,
                     ' joined by " - ", then the extension.
-                    IO.File.Copy(GetName, TextBox4.Text & "\" & My.Settings.ProjectPrefixName & " - " & nos & " - " & s & GetExt)
+                    IO.File.Copy(templatePath, TextBox4.Text & "\" & My.Settings.ProjectPrefixName & " - " & templateBaseName & " - " & s & templateExt)
                     MsgBox("Project document created successfully.", MsgBoxStyle.Information, "OPTi-P2 Mitteilung")
                 Else
                     MsgBox("The selected template can not be accessed." & vbNewLine & "Please check the installation of the templates folder.", MsgBoxStyle.Information, "OPTi-P2 Mitteilung")
@@ -305,13 +305,13 @@ Public Class frmCreateDocument
             Else
                 Dim s As String = TextBox3.Text
                 Dim dl As New IO.FileInfo(tPath & ListBox2.SelectedItem.ToString)
-                Dim GetName As String = uPath & ListBox2.SelectedItem.ToString
-                Dim GetExt As String = dl.Extension
-                Dim nos As String = IO.Path.GetFileNameWithoutExtension(dl.Name)
-                If IO.File.Exists(GetName) Then
+                Dim templatePath As String = uPath & ListBox2.SelectedItem.ToString
+                Dim templateExt As String = dl.Extension
+                Dim templateBaseName As String = IO.Path.GetFileNameWithoutExtension(dl.Name)
+                If IO.File.Exists(templatePath) Then
                     ' The target folder is stageDir plus the phase chosen in ComboBox2. Nothing
                     ' selected ends in the error handler.
-                    IO.File.Copy(GetName, stageDir & ComboBox2.SelectedItem.ToString & "\" & My.Settings.ProjectPrefixName & " - " & nos & " - " & s & GetExt)
+                    IO.File.Copy(templatePath, stageDir & ComboBox2.SelectedItem.ToString & "\" & My.Settings.ProjectPrefixName & " - " & templateBaseName & " - " & s & templateExt)
                     MsgBox("Projektdokument ist erfolgreich angelegt.", MsgBoxStyle.Information, "OPTi-P2 Mitteilung")
                 Else
                     MsgBox("Auf die ausgewählte Vorlage kann nicht zugegriffen werden." & vbNewLine & "Bitte überprüfen Sie die Installation des Vorlagenverzeichnisses.", MsgBoxStyle.Information, "OPTi-P2 Mitteilung")

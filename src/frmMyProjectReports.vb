@@ -70,10 +70,10 @@ Public Class frmMyProjectReports
     End Sub
 
     ''' <summary>
-    ''' Adds one branch under the central topic of the active map for each XML entry named Project.
+    ''' Adds one branch under the central topic of the active map for each XML entry named projectName.
     ''' Each branch holds the time, phase progress, status and comments.
     ''' </summary>
-    Private Sub AddTopicToReport(ByVal Project As String)
+    Private Sub AddTopicToReport(ByVal projectName As String)
         Dim myLeadTopic As Mindjet.MindManager.Interop.Topic
         Dim myStartDate, myEndDate As Date
         Dim myDiff As TimeSpan
@@ -115,36 +115,36 @@ Public Class frmMyProjectReports
         ' method's Try, so RecurseNodes catches it and stops walking the current node collection.
         xmlDoc.Load(Connect.strProjectTemplates & "xmlMyProjects.xml")
         Dim xmlRoot As Xml.XmlNode = xmlDoc.SelectSingleNode("MyProjects")
-        Dim xmlNode As Xml.XmlNode
+        Dim projectEntry As Xml.XmlNode
 
         Try
-            For Each xmlNode In xmlRoot.ChildNodes
+            For Each projectEntry In xmlRoot.ChildNodes
                 ' Matches on the tree node's text. Every entry with that name adds its own project
                 ' branch. A child without attributes, or without this attribute, throws and ends
                 ' the scan.
-                If xmlNode.Attributes.Item("ProjectPrefixName").Value = Project Then
+                If projectEntry.Attributes.Item("ProjectPrefixName").Value = projectName Then
                     'Lese Daten aus node
-                    strPrjPrefixName = xmlNode.Attributes.Item("ProjectPrefixName").Value
-                    strPrjManager = xmlNode.Attributes.Item("ProjectManager").Value
-                    strPrjLocation = xmlNode.Attributes.Item("ProjectSaveLocation").Value
-                    strPlannedStartDate = xmlNode.Attributes.Item("PlannedStartDate").Value
-                    strPlannedEndDate = xmlNode.Attributes.Item("PlannedEndDate").Value
-                    strPrjType = xmlNode.Attributes.Item("ProjectType").Value
-                    strPrjDescription = xmlNode.Attributes.Item("ProjectDescription").Value
-                    strPrjStatus = xmlNode.Attributes.Item("ProjectStatus").Value
-                    strPrjComments = xmlNode.Attributes.Item("ProjectComments").Value
-                    strOA = xmlNode.Attributes.Item("ProgressOA").Value
-                    strSP = xmlNode.Attributes.Item("ProgressSP").Value
-                    strDP = xmlNode.Attributes.Item("ProgressDP").Value
-                    strIP = xmlNode.Attributes.Item("ProgressIP").Value
-                    strCP = xmlNode.Attributes.Item("ProgressCP").Value
-                    strPathDailyLog = xmlNode.Attributes.Item("PathDailyLog").Value
-                    strPathExecDesktop = xmlNode.Attributes.Item("PathExecutionDesktop").Value
-                    strPathOrgChart = xmlNode.Attributes.Item("PathOrgChart").Value
-                    strPathRiskReg = xmlNode.Attributes.Item("PathRiskRegister").Value
-                    strPathQualityReg = xmlNode.Attributes.Item("PathQualityRegister").Value
-                    strPathLessonsLog = xmlNode.Attributes.Item("PathLessonsLog").Value
-                    strPathDocumentDesktop = xmlNode.Attributes.Item("PathDocumentDesktop").Value
+                    strPrjPrefixName = projectEntry.Attributes.Item("ProjectPrefixName").Value
+                    strPrjManager = projectEntry.Attributes.Item("ProjectManager").Value
+                    strPrjLocation = projectEntry.Attributes.Item("ProjectSaveLocation").Value
+                    strPlannedStartDate = projectEntry.Attributes.Item("PlannedStartDate").Value
+                    strPlannedEndDate = projectEntry.Attributes.Item("PlannedEndDate").Value
+                    strPrjType = projectEntry.Attributes.Item("ProjectType").Value
+                    strPrjDescription = projectEntry.Attributes.Item("ProjectDescription").Value
+                    strPrjStatus = projectEntry.Attributes.Item("ProjectStatus").Value
+                    strPrjComments = projectEntry.Attributes.Item("ProjectComments").Value
+                    strOA = projectEntry.Attributes.Item("ProgressOA").Value
+                    strSP = projectEntry.Attributes.Item("ProgressSP").Value
+                    strDP = projectEntry.Attributes.Item("ProgressDP").Value
+                    strIP = projectEntry.Attributes.Item("ProgressIP").Value
+                    strCP = projectEntry.Attributes.Item("ProgressCP").Value
+                    strPathDailyLog = projectEntry.Attributes.Item("PathDailyLog").Value
+                    strPathExecDesktop = projectEntry.Attributes.Item("PathExecutionDesktop").Value
+                    strPathOrgChart = projectEntry.Attributes.Item("PathOrgChart").Value
+                    strPathRiskReg = projectEntry.Attributes.Item("PathRiskRegister").Value
+                    strPathQualityReg = projectEntry.Attributes.Item("PathQualityRegister").Value
+                    strPathLessonsLog = projectEntry.Attributes.Item("PathLessonsLog").Value
+                    strPathDocumentDesktop = projectEntry.Attributes.Item("PathDocumentDesktop").Value
 
 
                     'calculate # of days in project

@@ -182,8 +182,8 @@ Public Class frmMyProjects
         Dim ParentNode As Xml.XmlNode = myXMLfile.SelectSingleNode("MyProjects")
         Dim ChildNode As Xml.XmlNode
 
-        Dim lngLokal As Integer = 0
-        Dim lngRemote As Integer = 0
+        Dim localCount As Integer = 0
+        Dim remoteCount As Integer = 0
 
         Try  'count Number of Local Projects and Remote Projects
             For Each ChildNode In ParentNode.ChildNodes
@@ -191,10 +191,10 @@ Public Class frmMyProjects
                     ' Matching uses Contains, so a ProjectType holding both words is counted and
                     ' listed in both groups.
                     If ChildNode.Attributes.Item("ProjectType").Value.Contains("Lokal") Then
-                        lngLokal = lngLokal + 1
+                        localCount = localCount + 1
                     End If
                     If ChildNode.Attributes.Item("ProjectType").Value.Contains("Remote") Then
-                        lngRemote = lngRemote + 1
+                        remoteCount = remoteCount + 1
                     End If
                 End If
             Next
@@ -256,8 +256,8 @@ Public Class frmMyProjects
             TreeView1.Nodes.Item(0).Expand()
             ' Example: three local entries give "Lokal (3)". The counts come from the attributes,
             ' not from the node lists.
-            TreeView1.Nodes.Item(0).Nodes(0).Text = "Lokal (" & lngLokal & ")"
-            TreeView1.Nodes.Item(0).Nodes(1).Text = "Remote (" & lngRemote & ")"
+            TreeView1.Nodes.Item(0).Nodes(0).Text = "Lokal (" & localCount & ")"
+            TreeView1.Nodes.Item(0).Nodes(1).Text = "Remote (" & remoteCount & ")"
         Catch ex As Exception
             HandleError("Error: " & ex.Message & ". Stack: " & ex.StackTrace)
         End Try
@@ -299,16 +299,16 @@ Public Class frmMyProjects
 
     Private Sub btnNew_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnNew.Click
         Try
-            Dim frmNewProject As New frmNewProject
+            Dim newProjectForm As New frmNewProject
 
-            If frmNewProject.ShowDialog = Windows.Forms.DialogResult.OK Then
+            If newProjectForm.ShowDialog = Windows.Forms.DialogResult.OK Then
                 ' New is disabled while the project is created, blocking a second click. It is
                 ' re-enabled after the refresh in every case.
                 btnNew.Enabled = False
                 CreateNewProject()
-                frmNewProject.Close()
+                newProjectForm.Close()
             Else
-                frmNewProject.Close()
+                newProjectForm.Close()
             End If
         Catch ex As Exception
             HandleError("Error: " & ex.Message & ". Stack: " & ex.StackTrace)

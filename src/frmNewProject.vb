@@ -8,9 +8,9 @@ Public Class frmNewProject
     ''' type.
     ''' </summary>
     Private vRegEx As Boolean = False
-    Private vProjectManagber As Boolean = False
+    Private vProjectManager As Boolean = False
     Private vDirectory As Boolean = False
-    Private vButton As Boolean = False
+    Private vDates As Boolean = False
     Private RegexObj As New Regex("[<>:/\\|?*""]|^\s*$", RegexOptions.IgnoreCase)
 
     ' ===============================================================================================================================================================
@@ -23,7 +23,7 @@ Public Class frmNewProject
 
         ' Add any initialization after the InitializeComponent() call.
         dtpPlannedStartDate.Value = Date.Today
-        ' Setting this value runs dtpPlannedEndDate_ValueChanged, so vButton already starts True
+        ' Setting this value runs dtpPlannedEndDate_ValueChanged, so vDates already starts True
         ' for the one-day default.
         dtpPlannedEndDate.Value = Date.Today.AddDays(1)
 
@@ -35,13 +35,13 @@ Public Class frmNewProject
         xDoc.Load(Connect.strProjectTemplates & "xmlMySchemas.xml")
 
         'Select the root node that holds the schemas
-        Dim File As XmlNode = xDoc.SelectSingleNode("MySchemas")
+        Dim schemasRoot As XmlNode = xDoc.SelectSingleNode("MySchemas")
         'retrieve the name of each schema.
 
-        For Each TemplateMe As XmlNode In File.ChildNodes
+        For Each schemaNode As XmlNode In schemasRoot.ChildNodes
             ' Every child of MySchemas must carry a Name attribute, or this line throws and the
             ' form is not created.
-            cboProjectSchema.Items.Add(TemplateMe.Attributes.Item("Name").Value)
+            cboProjectSchema.Items.Add(schemaNode.Attributes.Item("Name").Value)
         Next
     End Sub
 
@@ -88,11 +88,11 @@ Public Class frmNewProject
             ' The manager needs at least two characters.
             If txtProjectManager.Text.Length > 1 Then
                 txtProjectSaveLocation.Enabled = True
-                vProjectManagber = True
+                vProjectManager = True
                 ValidateForm()
             Else
                 txtProjectSaveLocation.Enabled = False
-                vProjectManagber = False
+                vProjectManager = False
                 ValidateForm()
             End If
         Catch ex As Exception
@@ -129,7 +129,7 @@ Public Class frmNewProject
                 dtpPlannedEndDate_ValueChanged(sender, e)
             Else
                 dtpPlannedEndDate.Enabled = False
-                vButton = False
+                vDates = False
                 ValidateForm()
             End If
         Catch ex As Exception
@@ -141,10 +141,10 @@ Public Class frmNewProject
         Try
             ' The end must be strictly after the start, so equal dates keep the button off.
             If dtpPlannedEndDate.Value > dtpPlannedStartDate.Value Then
-                vButton = True
+                vDates = True
                 ValidateForm()
             Else
-                vButton = False
+                vDates = False
                 ValidateForm()
             End If
         Catch ex As Exception
@@ -168,7 +168,7 @@ Public Class frmNewProject
 
     Public Sub ValidateForm()
         Try
-            If vRegEx = True And vProjectManagber = True And vDirectory = True And vButton = True Then
+            If vRegEx = True And vProjectManager = True And vDirectory = True And vDates = True Then
                 ' Typed combo text gives index -1 and keeps the button off.
                 If cboProjectType.SelectedIndex = 0 Or cboProjectType.SelectedIndex = 1 Then
                     btnCreateProject.Enabled = True
@@ -191,7 +191,7 @@ Public Class frmNewProject
         ValidateForm()
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles btnFolder.Click
+    Private Sub btnFolder_Click(sender As Object, e As EventArgs) Handles btnFolder.Click
         Try
             If FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 txtProjectSaveLocation.Text = FolderBrowserDialog1.SelectedPath.ToString()

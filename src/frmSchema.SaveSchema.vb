@@ -21,14 +21,14 @@ Partial Public Class frmSchema
         ' already end with a path separator.
         xmlTemplDoc.Load(strProjectTemplates + "xmlMySchemas.xml")
         ' The root element must be named MySchemas exactly. If it is absent, SelectSingleNode
-        ' returns Nothing and the first use of TemplNodes inside the Try throws. The error is then
+        ' returns Nothing and the first use of schemasRoot inside the Try throws. The error is then
         ' shown and nothing is written.
-        Dim TemplNodes As XmlNode = xmlTemplDoc.SelectSingleNode("MySchemas")
+        Dim schemasRoot As XmlNode = xmlTemplDoc.SelectSingleNode("MySchemas")
         ' Errors raised from here up to and including the Save are caught and shown below. The
         ' document Load above is not covered by this handler.
         Try
             'Go through each node in templates and find node name that match the name of a template in SchemaList()
-            For Each childNode As XmlNode In TemplNodes.ChildNodes
+            For Each childNode As XmlNode In schemasRoot.ChildNodes
                 ' Every schema element needs a Name attribute, or this line throws and the save is
                 ' abandoned. The loop does not stop at the first match. If two schemas share the
                 ' same name, both receive the same values.

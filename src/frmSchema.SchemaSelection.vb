@@ -33,26 +33,26 @@ Partial Public Class frmSchema
             ' Connect.ProjectSchema has already been switched to the new pick at this point. If
             ' the file load or any later step throws, it still names the new schema while the tree
             ' and the fields may hold only part of it.
-            Dim xmld3 As XmlDocument
-            Dim xmlTopNode3 As XmlNode
+            Dim schemasDoc As XmlDocument
+            Dim schemasRoot As XmlNode
 
-            xmld3 = New XmlDocument()
+            schemasDoc = New XmlDocument()
             ' The file name is appended straight to strProjectTemplates with no separator added,
             ' so that value must already end with a path separator. Example: a folder value
             ' without its trailing separator yields a file name glued onto the folder name, and
             ' Load throws. A missing or malformed file also throws here. The tree is then left
             ' with its three branches empty.
-            xmld3.Load(Connect.strProjectTemplates & "xmlMySchemas.xml")
+            schemasDoc.Load(Connect.strProjectTemplates & "xmlMySchemas.xml")
             ' The root element must be named exactly MySchemas. With any other root,
             ' SelectSingleNode returns Nothing and the loop below throws on it.
-            xmlTopNode3 = xmld3.SelectSingleNode("MySchemas")
+            schemasRoot = schemasDoc.SelectSingleNode("MySchemas")
 
             ' Every child of MySchemas is taken as one schema and must be an element with a Name
             ' attribute. An XML comment or a child without Name has no usable attribute and
             ' throws, which stops the loading. The loop does not stop at the first match. If two
             ' schemas share a name, both are read, later values overwrite earlier fields and the
             ' tree holds the entries of both. If none matches, the branches stay empty.
-            For Each node As XmlNode In xmlTopNode3.ChildNodes
+            For Each node As XmlNode In schemasRoot.ChildNodes
                 ' Name is read without a check, so a schema element lacking it throws rather than
                 ' being skipped. The compare is against the combo text, so the combo items must be
                 ' spelled exactly as the Name attributes in the file.
