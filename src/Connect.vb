@@ -91,7 +91,7 @@ Imports Mindjet.MindManager.Interop
     Public Shared ProjectDescription As String = ""
 
     ' Ribbon Tab 
-    Dim appRibbonControl As Mindjet.MindManager.Interop.ribbonTab
+    Dim appRibbonTab As Mindjet.MindManager.Interop.ribbonTab
 
     ' Ribbon Groups
     Dim rgPreProject As RibbonGroup
@@ -281,7 +281,7 @@ Imports Mindjet.MindManager.Interop
                 rgResource.Delete()
 
                 ' Delete Ribbons
-                appRibbonControl.Delete()
+                appRibbonTab.Delete()
 
                 'Null the application object reference 
                 o_MM = Nothing
@@ -441,14 +441,14 @@ Imports Mindjet.MindManager.Interop
                 cs_ProcessURL.Command = c_ProcessURL
 
                 '-----------------OPTi-P2 Ribbon
-                appRibbonControl = CreateRibbon(o_MM, "OPTi-P2" & Chr(153), "urn:app.opti-p2v2.main.ribbon")
+                appRibbonTab = CreateRibbon(o_MM, "OPTi-P2" & Chr(153), "urn:app.opti-p2v2.main.ribbon")
 
                 '------------------OPTi-P2 Ribbon Groups
-                rgResource = CreateGroupTab(appRibbonControl, "Ressourcen", "urn:OP2V2.Group.rgResource")
-                rgControl = CreateGroupTab(appRibbonControl, "Steuerung", "urn:OP2V2.Group.rgControl")
-                rgStatus = CreateGroupTab(appRibbonControl, "Status", "urn:OP2V2.Group.rgStatus")
-                rgViewEdit = CreateGroupTab(appRibbonControl, "Zeige/Bearbeite", "urn:OP2V2.Group.ViewEdit")
-                rgCreateAmend = CreateGroupTab(appRibbonControl, "Anlegen/Bearbeiten", "urn:OP2V2.Group.CreateAmend")
+                rgResource = CreateGroupTab(appRibbonTab, "Ressourcen", "urn:OP2V2.Group.rgResource")
+                rgControl = CreateGroupTab(appRibbonTab, "Steuerung", "urn:OP2V2.Group.rgControl")
+                rgStatus = CreateGroupTab(appRibbonTab, "Status", "urn:OP2V2.Group.rgStatus")
+                rgViewEdit = CreateGroupTab(appRibbonTab, "Zeige/Bearbeite", "urn:OP2V2.Group.ViewEdit")
+                rgCreateAmend = CreateGroupTab(appRibbonTab, "Anlegen/Bearbeiten", "urn:OP2V2.Group.CreateAmend")
 
                 'Create a command to add to the Menu and the Toolbar
                 cmdProperties = o_MM.Commands.Add(AddinProgIdAttr, "cmdProperties")
@@ -963,7 +963,7 @@ Imports Mindjet.MindManager.Interop
         Call ogcGuidance.cs_UserGuidance_Fire()
     End Sub
 
-    Public Sub c_NEwDoc_Click() Handles c_NewDoc.Click
+    Public Sub c_NewDoc_Click() Handles c_NewDoc.Click
         Call ogcGuidance.cs_NewDoc_Fire()
     End Sub
 
@@ -1433,7 +1433,7 @@ Imports Mindjet.MindManager.Interop
     End Sub
 
     ' This command is active just if a project is open
-    Public Sub cmdask_UpdateState(ByRef pEnabled As Boolean, ByRef pChecked As Boolean) Handles cmdTask.UpdateState
+    Public Sub cmdTask_UpdateState(ByRef pEnabled As Boolean, ByRef pChecked As Boolean) Handles cmdTask.UpdateState
         Try
             If (ProjectOpen) AndAlso (o_MM(False).Count > 0) Then
                 If o_MM.ActiveDocument.CentralTopic.Text.Contains("Cockpit der Ausführung") Then

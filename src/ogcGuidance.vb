@@ -15,12 +15,12 @@ Public Class ogcGuidance
 
     Public Shared Sub cs_Input_Fire()
         Try
-            Dim dTopic As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("OGCURL")
-            If dTopic <> "null" Then
+            Dim ogcPage As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("OGCURL")
+            If ogcPage <> "null" Then
                 Connect.OGCTpaneOPV2.Activate()
                 Connect.OGCTpaneOPV2.Visible = True
                 Connect.OGCTpaneOPV2.TabVisible = False
-                Connect.OTPOPV2.ogcBrowser = Connect.strProjectTemplates & pLang & "\Guidance Templates\" & dTopic
+                Connect.OTPOPV2.ogcBrowser = Connect.strProjectTemplates & pLang & "\Guidance Templates\" & ogcPage
             End If
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & vbCrLf & ". Stack: " & ex.StackTrace)
@@ -30,12 +30,12 @@ Public Class ogcGuidance
 
     Public Shared Sub cs_Output_Fire()
         Try
-            Dim dTopic As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("OGCURL")
-            If dTopic <> "null" Then
+            Dim ogcPage As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("OGCURL")
+            If ogcPage <> "null" Then
                 Connect.OGCTpaneOPV2.Activate()
                 Connect.OGCTpaneOPV2.Visible = True
                 Connect.OGCTpaneOPV2.TabVisible = False
-                Connect.OTPOPV2.ogcBrowser = Connect.strProjectTemplates & pLang & "\Guidance Templates\" & dTopic
+                Connect.OTPOPV2.ogcBrowser = Connect.strProjectTemplates & pLang & "\Guidance Templates\" & ogcPage
             End If
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & vbCrLf & ". Stack: " & ex.StackTrace)
@@ -54,12 +54,12 @@ Public Class ogcGuidance
 
     Public Shared Sub cs_ActivityURL_Fire()
         Try
-            Dim dTopic As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("OGCURL")
-            If dTopic <> "null" Then
+            Dim ogcPage As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("OGCURL")
+            If ogcPage <> "null" Then
                 Connect.OGCTpaneOPV2.Activate()
                 Connect.OGCTpaneOPV2.Visible = True
                 Connect.OGCTpaneOPV2.TabVisible = False
-                Connect.OTPOPV2.ogcBrowser = Connect.strProjectTemplates & pLang & "\Guidance Templates\" & dTopic
+                Connect.OTPOPV2.ogcBrowser = Connect.strProjectTemplates & pLang & "\Guidance Templates\" & ogcPage
             End If
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & vbCrLf & ". Stack: " & ex.StackTrace)
@@ -68,18 +68,18 @@ Public Class ogcGuidance
 
     Public Shared Sub cs_NextActivity_Fire()
         Try
-            Dim x_LinkedMap As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("LinkedMap")
-            Dim DocumnetFolder As String = Connect.o_MM.ActiveDocument.Path.ToString
-            Connect.o_MM.Documents(False).Open(DocumnetFolder & "\" & My.Settings.ProjectPrefixName & " - " & x_LinkedMap, "", True)
+            Dim linkedMap As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("LinkedMap")
+            Dim documentFolder As String = Connect.o_MM.ActiveDocument.Path.ToString
+            Connect.o_MM.Documents(False).Open(documentFolder & "\" & My.Settings.ProjectPrefixName & " - " & linkedMap, "", True)
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & vbCrLf & ". Stack: " & ex.StackTrace)
         End Try
     End Sub
     Public Shared Sub cs_PreviousActivity_Fire()
         Try
-            Dim x_LinkedMap As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("LinkedMap")
-            Dim DocumnetFolder As String = Connect.o_MM.ActiveDocument.Path.ToString
-            Connect.o_MM.Documents(False).Open(DocumnetFolder & "\" & My.Settings.ProjectPrefixName & " - " & x_LinkedMap, "", True)
+            Dim linkedMap As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("LinkedMap")
+            Dim documentFolder As String = Connect.o_MM.ActiveDocument.Path.ToString
+            Connect.o_MM.Documents(False).Open(documentFolder & "\" & My.Settings.ProjectPrefixName & " - " & linkedMap, "", True)
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & vbCrLf & ". Stack: " & ex.StackTrace)
         End Try
@@ -87,12 +87,12 @@ Public Class ogcGuidance
 
     Public Shared Sub cs_Update_Fire()
         Try
-            Dim dTopic As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("OGCURL")
-            If dTopic <> "null" Then
+            Dim ogcPage As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("OGCURL")
+            If ogcPage <> "null" Then
                 Connect.OGCTpaneOPV2.Activate()
                 Connect.OGCTpaneOPV2.Visible = True
                 Connect.OGCTpaneOPV2.TabVisible = False
-                Connect.OTPOPV2.ogcBrowser = Connect.strProjectTemplates & pLang & "\Guidance Templates\" & dTopic
+                Connect.OTPOPV2.ogcBrowser = Connect.strProjectTemplates & pLang & "\Guidance Templates\" & ogcPage
             End If
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & vbCrLf & ". Stack: " & ex.StackTrace)
@@ -101,12 +101,12 @@ Public Class ogcGuidance
 
     Public Shared Sub cs_Confirm_Fire()
         Try
-            Dim dTopic As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("OGCURL")
-            If dTopic <> "null" Then
+            Dim ogcPage As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("OGCURL")
+            If ogcPage <> "null" Then
                 Connect.OGCTpaneOPV2.Activate()
                 Connect.OGCTpaneOPV2.Visible = True
                 Connect.OGCTpaneOPV2.TabVisible = False
-                Connect.OTPOPV2.ogcBrowser = Connect.strProjectTemplates & pLang & "\Guidance Templates\" & dTopic
+                Connect.OTPOPV2.ogcBrowser = Connect.strProjectTemplates & pLang & "\Guidance Templates\" & ogcPage
             End If
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & vbCrLf & ". Stack: " & ex.StackTrace)
@@ -115,12 +115,12 @@ Public Class ogcGuidance
 
     Public Shared Sub cs_Create_Fire()
         Try
-            Dim dTopic As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("OGCURL")
-            If dTopic <> "null" Then
+            Dim ogcPage As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("OGCURL")
+            If ogcPage <> "null" Then
                 Connect.OGCTpaneOPV2.Activate()
                 Connect.OGCTpaneOPV2.Visible = True
                 Connect.OGCTpaneOPV2.TabVisible = False
-                Connect.OTPOPV2.ogcBrowser = Connect.strProjectTemplates & pLang & "\Guidance Templates\" & dTopic
+                Connect.OTPOPV2.ogcBrowser = Connect.strProjectTemplates & pLang & "\Guidance Templates\" & ogcPage
             End If
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & vbCrLf & ". Stack: " & ex.StackTrace)
@@ -129,12 +129,12 @@ Public Class ogcGuidance
 
     Public Shared Sub cs_Assemble_Fire()
         Try
-            Dim dTopic As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("OGCURL")
-            If dTopic <> "null" Then
+            Dim ogcPage As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("OGCURL")
+            If ogcPage <> "null" Then
                 Connect.OGCTpaneOPV2.Activate()
                 Connect.OGCTpaneOPV2.Visible = True
                 Connect.OGCTpaneOPV2.TabVisible = False
-                Connect.OTPOPV2.ogcBrowser = Connect.strProjectTemplates & pLang & "\Guidance Templates\" & dTopic
+                Connect.OTPOPV2.ogcBrowser = Connect.strProjectTemplates & pLang & "\Guidance Templates\" & ogcPage
             End If
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & vbCrLf & ". Stack: " & ex.StackTrace)
@@ -143,12 +143,12 @@ Public Class ogcGuidance
 
     Public Shared Sub cs_Request_Fire()
         Try
-            Dim dTopic As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("OGCURL")
-            If dTopic <> "null" Then
+            Dim ogcPage As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("OGCURL")
+            If ogcPage <> "null" Then
                 Connect.OGCTpaneOPV2.Activate()
                 Connect.OGCTpaneOPV2.Visible = True
                 Connect.OGCTpaneOPV2.TabVisible = False
-                Connect.OTPOPV2.ogcBrowser = Connect.strProjectTemplates & pLang & "\Guidance Templates\" & dTopic
+                Connect.OTPOPV2.ogcBrowser = Connect.strProjectTemplates & pLang & "\Guidance Templates\" & ogcPage
             End If
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & vbCrLf & ". Stack: " & ex.StackTrace)
@@ -157,12 +157,12 @@ Public Class ogcGuidance
 
     Public Shared Sub cs_Raise_Fire()
         Try
-            Dim dTopic As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("OGCURL")
-            If dTopic <> "null" Then
+            Dim ogcPage As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("OGCURL")
+            If ogcPage <> "null" Then
                 Connect.OGCTpaneOPV2.Activate()
                 Connect.OGCTpaneOPV2.Visible = True
                 Connect.OGCTpaneOPV2.TabVisible = False
-                Connect.OTPOPV2.ogcBrowser = Connect.strProjectTemplates & pLang & "\Guidance Templates\" & dTopic
+                Connect.OTPOPV2.ogcBrowser = Connect.strProjectTemplates & pLang & "\Guidance Templates\" & ogcPage
             End If
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & vbCrLf & ". Stack: " & ex.StackTrace)
@@ -171,12 +171,12 @@ Public Class ogcGuidance
 
     Public Shared Sub cs_Recommendation_Fire()
         Try
-            Dim dTopic As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("OGCURL")
-            If dTopic <> "null" Then
+            Dim ogcPage As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("OGCURL")
+            If ogcPage <> "null" Then
                 Connect.OGCTpaneOPV2.Activate()
                 Connect.OGCTpaneOPV2.Visible = True
                 Connect.OGCTpaneOPV2.TabVisible = False
-                Connect.OTPOPV2.ogcBrowser = Connect.strProjectTemplates & pLang & "\Guidance Templates\" & dTopic
+                Connect.OTPOPV2.ogcBrowser = Connect.strProjectTemplates & pLang & "\Guidance Templates\" & ogcPage
             End If
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & vbCrLf & ". Stack: " & ex.StackTrace)
@@ -185,12 +185,12 @@ Public Class ogcGuidance
 
     Public Shared Sub cs_Obtain_Fire()
         Try
-            Dim dTopic As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("OGCURL")
-            If dTopic <> "null" Then
+            Dim ogcPage As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("OGCURL")
+            If ogcPage <> "null" Then
                 Connect.OGCTpaneOPV2.Activate()
                 Connect.OGCTpaneOPV2.Visible = True
                 Connect.OGCTpaneOPV2.TabVisible = False
-                Connect.OTPOPV2.ogcBrowser = Connect.strProjectTemplates & pLang & "\Guidance Templates\" & dTopic
+                Connect.OTPOPV2.ogcBrowser = Connect.strProjectTemplates & pLang & "\Guidance Templates\" & ogcPage
             End If
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & vbCrLf & ". Stack: " & ex.StackTrace)
@@ -199,12 +199,12 @@ Public Class ogcGuidance
 
     Public Shared Sub cs_Close_Fire()
         Try
-            Dim dTopic As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("OGCURL")
-            If dTopic <> "null" Then
+            Dim ogcPage As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("OGCURL")
+            If ogcPage <> "null" Then
                 Connect.OGCTpaneOPV2.Activate()
                 Connect.OGCTpaneOPV2.Visible = True
                 Connect.OGCTpaneOPV2.TabVisible = False
-                Connect.OTPOPV2.ogcBrowser = Connect.strProjectTemplates & pLang & "\Guidance Templates\" & dTopic
+                Connect.OTPOPV2.ogcBrowser = Connect.strProjectTemplates & pLang & "\Guidance Templates\" & ogcPage
             End If
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & vbCrLf & ". Stack: " & ex.StackTrace)
@@ -213,13 +213,12 @@ Public Class ogcGuidance
 
     Public Shared Sub cs_UserGuidance_Fire()
         Try
-            Dim dTopic As String = ""
-            dTopic = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("UserURL")
-            If dTopic <> "*" Then
+            Dim userUrl As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("UserURL")
+            If userUrl <> "*" Then
                 Connect.OGCTpaneOPV2.Activate()
                 Connect.OGCTpaneOPV2.Visible = True
                 Connect.OGCTpaneOPV2.TabVisible = False
-                Connect.OTPOPV2.ogcBrowser = dTopic
+                Connect.OTPOPV2.ogcBrowser = userUrl
             End If
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & vbCrLf & ". Stack: " & ex.StackTrace)
@@ -239,12 +238,12 @@ Public Class ogcGuidance
     End Sub
     Public Shared Sub cs_ProcessURL_Fire()
         Try
-            Dim dTopic As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("OGCURL")
-            If dTopic <> "null" Then
+            Dim ogcPage As String = Connect.o_MM.ActiveDocument.Selection.PrimaryTopic.Item("http://www.olympic-limited.co.uk").GetAttributeValue("OGCURL")
+            If ogcPage <> "null" Then
                 Connect.OGCTpaneOPV2.Activate()
                 Connect.OGCTpaneOPV2.Visible = True
                 Connect.OGCTpaneOPV2.TabVisible = False
-                Connect.OTPOPV2.ogcBrowser = Connect.strProjectTemplates & pLang & "\Guidance Templates\" & dTopic
+                Connect.OTPOPV2.ogcBrowser = Connect.strProjectTemplates & pLang & "\Guidance Templates\" & ogcPage
             End If
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & vbCrLf & ". Stack: " & ex.StackTrace)

@@ -257,7 +257,7 @@ Public Class GuidanceTests
                                                  Dialogs.ExpectMessage()
                                                  f.Button9.PerformClick()
                                              End Sub)
-        Call New Connect().c_NEwDoc_Click()
+        Call New Connect().c_NewDoc_Click()
         Assert.Equal(0, Dialogs.Pending)
         Assert.True(File.Exists(folder & "\Projektdokumente\Berichte\P9 - Eigene Vorlage - Mai.doc"))
         Assert.Equal({"Benutzervorlagen", "Kernvorlagen"}, captions)

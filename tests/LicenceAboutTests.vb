@@ -151,7 +151,7 @@ Public Class LicenceAboutTests
                                                  f.Button3.PerformClick()
                                                  f.Close()
                                              End Sub)
-        Call New Connect().c_NEwDoc_Click()
+        Call New Connect().c_NewDoc_Click()
         Assert.Equal(0, Dialogs.Pending)
         Assert.Equal(New Object() {False, "Es existieren keine Projektstages/-phasen"}, stages)
         Assert.StartsWith("Error: ", report)

@@ -58,13 +58,13 @@ Module MCheckForUpdates
     'Checking for updates
     Public Function CheckUpdates() As Boolean
         Dim updateAvailable As Boolean
-        Dim UpdateCheck As String = "http://support.vendor.example/Add-inUpdateChecks/OP.DE." & Version() & ".txt"
+        Dim updateCheckUrl As String = "http://support.vendor.example/Add-inUpdateChecks/OP.DE." & Version() & ".txt"
 
         ' An update is offered only when the main site answers but no file exists for this
         ' version. A file for this version means it is current, and an unreachable site means no
         ' update.
         If UrlIsValid("http://www.vendor.example") Then
-            If UrlIsValid(UpdateCheck) Then
+            If UrlIsValid(updateCheckUrl) Then
                 updateAvailable = False
             Else
                 updateAvailable = True
@@ -92,13 +92,13 @@ Module MCheckForUpdates
             url = "http://" & url
         End If
 
-        Dim HttpWebRequest As HttpWebRequest = Nothing
-        Dim HttpWebResponse As HttpWebResponse = Nothing
+        Dim request As HttpWebRequest = Nothing
+        Dim response As HttpWebResponse = Nothing
         Try
-            HttpWebRequest = WebRequest.Create(url)
+            request = WebRequest.Create(url)
             ' GetResponse throws on error statuses such as 404 and on network failures, so these
             ' all return False.
-            HttpWebResponse = HttpWebRequest.GetResponse
+            response = request.GetResponse
             Return True
         Catch ex As WebException
             ' An error status carries its own response, which holds the connection as well.
@@ -109,8 +109,8 @@ Module MCheckForUpdates
         Finally
             ' Closing releases the connection; left open, later requests to the same host can
             ' hang.
-            If Not (HttpWebResponse Is Nothing) Then
-                HttpWebResponse.Close()
+            If Not (response Is Nothing) Then
+                response.Close()
             End If
         End Try
     End Function
