@@ -86,7 +86,7 @@ Imports Mindjet.MindManager.Interop
     ''' </summary>
     Public Shared ProjectPrefixName As String = ""
     Public Shared ProjectManager As String = ""
-    Public Shared ProjectSaveLOcation As String = ""
+    Public Shared ProjectSaveLocation As String = ""
     Public Shared ProjectType As String = ""
     Public Shared ProjectDescription As String = ""
 

@@ -13,7 +13,7 @@ Partial Module NewProject
         ' example, location "C:\P" and prefix "X1" give "C:\P\X1\X1 - Cockpit der
         ' Ausführung.mmap". Both map files must already exist there, because they are opened, not
         ' created.
-        Dim sPath As String = Connect.ProjectSaveLOcation & "\" & Connect.ProjectPrefixName
+        Dim sPath As String = Connect.ProjectSaveLocation & "\" & Connect.ProjectPrefixName
         Dim o_Proj_Progress As New frmCreateProgress()
         o_Proj_Progress.Show()
 

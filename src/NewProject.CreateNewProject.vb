@@ -8,7 +8,7 @@ Partial Module NewProject
 
 
     ''' <summary>
-    ''' Builds a new project workspace under ProjectSaveLOcation, named by ProjectPrefixName. Any
+    ''' Builds a new project workspace under ProjectSaveLocation, named by ProjectPrefixName. Any
     ''' schema other than "Default" first overrides the module's template paths, bookmarks and
     ''' guidance values. Then the folder tree is created, templates and dashboards are copied and
     ''' renamed, and the framework is built.
@@ -22,7 +22,7 @@ Partial Module NewProject
         ' The folder is the save location joined to the prefix with one backslash. For example,
         ' "C:\Projects" and "Alpha" give "C:\Projects\Alpha". Every later path is built from this
         ' value.
-        Dim sProjFolder As String = Connect.ProjectSaveLOcation & "\" & Connect.ProjectPrefixName
+        Dim sProjFolder As String = Connect.ProjectSaveLocation & "\" & Connect.ProjectPrefixName
 
         Try
             ' The match is on the exact text "Default". With "Default", the XML is never read and

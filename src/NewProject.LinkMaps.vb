@@ -18,7 +18,7 @@ Partial Module NewProject
     Public Sub linkMaps(ByVal LinkedMap As String, ByVal mTopic As Topic)
         ' The project folder is named after the prefix and the file names below repeat it, so the
         ' prefix appears twice in each full path.
-        Dim ProjectLocation = Connect.ProjectSaveLOcation + "\" + Connect.ProjectPrefixName
+        Dim ProjectLocation = Connect.ProjectSaveLocation + "\" + Connect.ProjectPrefixName
         Try
             Dim tType As String
             ' The caller's topic gets its marker and link before the sub-map is opened. These two
@@ -30,7 +30,7 @@ Partial Module NewProject
             mTopic.CreateHyperlink("\Project Framework\" + Connect.ProjectPrefixName + " - " + LinkedMap)  'Add Hyper link from the Link Activity to linked map in sub folder
             ' Write permission is asserted for exactly the sub-map file. The full path here, the
             ' path opened below and the relative link above must name the same file. Example:
-            ' ProjectSaveLOcation "D:\Projekte", ProjectPrefixName "P1" and LinkedMap "Plan" give
+            ' ProjectSaveLocation "D:\Projekte", ProjectPrefixName "P1" and LinkedMap "Plan" give
             ' "D:\Projekte\P1\Project Framework\P1 - Plan".
             Dim writePermission = New System.Security.Permissions.FileIOPermission(Security.Permissions.FileIOPermissionAccess.Write, ProjectLocation + "\Project Framework\" + Connect.ProjectPrefixName + " - " + LinkedMap)
             ' The assertion holds for this method's stack frame until RevertAll at the end or until

@@ -9,7 +9,7 @@ Partial Module NewProject
     Private Sub WriteXml()
 
         ' For example, location "C:\P" and prefix "ABC" give "C:\P\ABC".
-        Dim strProjectPath As String = Connect.ProjectSaveLOcation & "\" & Connect.ProjectPrefixName
+        Dim strProjectPath As String = Connect.ProjectSaveLocation & "\" & Connect.ProjectPrefixName
 
         Try
             Dim doc As New XmlDocument
@@ -23,7 +23,7 @@ Partial Module NewProject
             'Add an attribute to the projectElement element
             projectElement.SetAttribute("ProjectPrefixName", Connect.ProjectPrefixName)
             projectElement.SetAttribute("ProjectManager", Connect.ProjectManager)
-            projectElement.SetAttribute("ProjectSaveLocation", Connect.ProjectSaveLOcation)
+            projectElement.SetAttribute("ProjectSaveLocation", Connect.ProjectSaveLocation)
             ' ToShortDateString uses the current culture, so the stored date format depends on the
             ' machine.
             projectElement.SetAttribute("PlannedStartDate", Connect.PlannedStartDate.ToShortDateString)

@@ -49,7 +49,7 @@ Public Class frmNewProject
         Try
             Connect.ProjectPrefixName = Trim(txtProjectPrefixName.Text)
             Connect.ProjectManager = txtProjectManager.Text
-            Connect.ProjectSaveLOcation = txtProjectSaveLocation.Text
+            Connect.ProjectSaveLocation = txtProjectSaveLocation.Text
             Connect.PlannedStartDate = dtpPlannedStartDate.Value
             Connect.PlannedEndDate = dtpPlannedEndDate.Value
             ' ValidateForm only enables the button with an item selected, so SelectedItem is set

@@ -1,5 +1,5 @@
 ' Test helpers: a fresh application data folder with the shipped data, a fresh stand-in host, and
-' answers for the modal dialogs a job opens.
+' answers for the modal dialogs a command opens.
 Imports System.Collections.Generic
 Imports System.Reflection
 Imports System.Diagnostics
@@ -98,7 +98,7 @@ Friend Module Support
     End Function
 End Module
 
-''' <summary>Answers the dialogs a job opens, in the order they are expected.</summary>
+''' <summary>Answers the dialogs a command opens, in the order they are expected.</summary>
 Public Module Dialogs
     Private ReadOnly Expected As New Queue(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
     Public ReadOnly Seen As New List(Of String)
