@@ -354,7 +354,6 @@ Partial Public Class frmSchema
                                 subchildNode.Attributes("Name").Value = activity40_Name
                                 subchildNode.Attributes("OGCGuidance").Value = activity40_OGCGuidance
                                 subchildNode.Attributes("UserGuidance").Value = activity40_UserGuidance
-                                subchildNode.Attributes("UserGuidance").Value = activity40_UserGuidance
                         End Select
                     Next
                 End If
