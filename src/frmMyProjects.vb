@@ -208,43 +208,43 @@ Public Class frmMyProjects
                     strMindMap = strPath & "\" & strProjectName & "\" & strProjectName & " - Cockpit des Projekts.mmap"
 
                     If ChildNode.Attributes.Item("ProjectType").Value.Contains("Lokal") Then
-                        Dim ChildNode1 As TreeNode = TreeView1.Nodes.Item(0).Nodes(0).Nodes.Add(strProjectName)
-                        ChildNode1.Tag = strPath
+                        Dim projectNode As TreeNode = TreeView1.Nodes.Item(0).Nodes(0).Nodes.Add(strProjectName)
+                        projectNode.Tag = strPath
                         If System.IO.File.Exists(strMindMap) Then
                             ' These are ImageList1 indices: 3 means the map exists, 4 means it is
                             ' missing, and 5 marks the currently loaded project.
-                            ChildNode1.ImageIndex = 3
-                            ChildNode1.SelectedImageIndex = 3
-                            ChildNode1.ForeColor = Color.DarkGreen
+                            projectNode.ImageIndex = 3
+                            projectNode.SelectedImageIndex = 3
+                            projectNode.ForeColor = Color.DarkGreen
                         Else
-                            ChildNode1.ImageIndex = 4
-                            ChildNode1.SelectedImageIndex = 4
-                            ChildNode1.ForeColor = Color.DarkRed
+                            projectNode.ImageIndex = 4
+                            projectNode.SelectedImageIndex = 4
+                            projectNode.ForeColor = Color.DarkRed
                         End If
-                        If ChildNode1.Text = My.Settings.ProjectPrefixName Then
-                            ChildNode1.ImageIndex = 5
-                            ChildNode1.SelectedImageIndex = 5
+                        If projectNode.Text = My.Settings.ProjectPrefixName Then
+                            projectNode.ImageIndex = 5
+                            projectNode.SelectedImageIndex = 5
                         End If
                     End If
 
                     If ChildNode.Attributes.Item("ProjectType").Value.Contains("Remote") Then
-                        Dim ChildNode1 As TreeNode = TreeView1.Nodes.Item(0).Nodes(1).Nodes.Add(strProjectName)
-                        ChildNode1.Tag = strPath
+                        Dim projectNode As TreeNode = TreeView1.Nodes.Item(0).Nodes(1).Nodes.Add(strProjectName)
+                        projectNode.Tag = strPath
                         If System.IO.File.Exists(strMindMap) Then
-                            ChildNode1.ImageIndex = 3
-                            ChildNode1.SelectedImageIndex = 3
-                            ChildNode1.ForeColor = Color.DarkGreen
+                            projectNode.ImageIndex = 3
+                            projectNode.SelectedImageIndex = 3
+                            projectNode.ForeColor = Color.DarkGreen
                         Else
-                            ChildNode1.ImageIndex = 4
-                            ChildNode1.SelectedImageIndex = 4
-                            ChildNode1.ForeColor = Color.DarkRed
+                            projectNode.ImageIndex = 4
+                            projectNode.SelectedImageIndex = 4
+                            projectNode.ForeColor = Color.DarkRed
                             ' Any remote entry with a missing map disables Open, whatever is
                             ' selected. The next AfterSelect sets the button again.
                             btnOpen.Enabled = False
                         End If
-                        If ChildNode1.Text = My.Settings.ProjectPrefixName Then
-                            ChildNode1.ImageIndex = 5
-                            ChildNode1.SelectedImageIndex = 5
+                        If projectNode.Text = My.Settings.ProjectPrefixName Then
+                            projectNode.ImageIndex = 5
+                            projectNode.SelectedImageIndex = 5
                         End If
                     End If
                 End If
